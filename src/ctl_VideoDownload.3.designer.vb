@@ -1,0 +1,4 @@
+Partial Class ctl_VideoDownload
+    Inherits System.Windows.Forms.UserControl
+
+End Class
