@@ -3,7 +3,11 @@ Imports System
 Imports System.Xml
 Imports System.Windows.Forms
 
+Public Delegate Sub onLanguageChangedEventHandler()
+
 Partial Class Lang
+    Public Shared Event onLanguageChanged As onLanguageChangedEventHandler
+
     ''' <summary>
     ''' Loads Lang\&lt;Lang&gt;.xml from the folder of the executable and copies its text into the
     ''' shared fields, one XML element per screen area. Every read without an IsNot Nothing check is

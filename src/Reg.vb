@@ -65,6 +65,13 @@ Public Class Reg
         End Try
         Return line
     End Function
+    ''' <summary>
+    ''' Starts each check from the unregistered state.
+    ''' </summary>
+    Public Shared Sub Init()
+        Registered = False
+        App.VersionType = AppVersionType.Unregister
+    End Sub
     Public Shared Function getAppType() As String
         Dim label1 As String = Lang.commLicenseType + ": Lite Version"
         Dim label2 As String = Lang.commLicenseType + ": Std Version"
@@ -76,11 +83,11 @@ Public Class Reg
         Dim version As AppVersionType = App.VersionType
 
         Select Case version
-            Case AppVersionType.unregistered
+            Case AppVersionType.Unregister
                 Return appUnknown
-            Case AppVersionType.reglite
+            Case AppVersionType.lite
                 Return label1
-            Case AppVersionType.regstd
+            Case AppVersionType.std
                 Return label2
             Case AppVersionType.pro
                 Return label3

@@ -13,6 +13,10 @@ Public Class frmAbout
     Dim mouse_offset As Point
 
     Dim ismove As Boolean = False
+    Private Sub frmMain_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs)
+        ismove = True
+        mouse_offset = e.Location
+    End Sub
     Private Sub frmMain_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles Me.MouseUp
         ismove = False
     End Sub

@@ -1,0 +1,18 @@
+''' <summary>
+''' Under the test host, Application.StartupPath is the host's folder, not the program's. The
+''' files the program reads beside its exe (Lang/*.xml …) are copied there once.
+''' </summary>
+Public Module ProgramFolder
+    Private done As Boolean = False
+
+    Public Sub Prepare()
+        If done Then Return
+        Dim source As String = AppDomain.CurrentDomain.BaseDirectory
+        Dim target As String = Windows.Forms.Application.StartupPath
+        For Each f As String In Directory.GetFiles(Path.Combine(source, "Lang"))
+            Directory.CreateDirectory(Path.Combine(target, "Lang"))
+            File.Copy(f, Path.Combine(target, "Lang", Path.GetFileName(f)), True)
+        Next
+        done = True
+    End Sub
+End Module
