@@ -62,6 +62,15 @@ Public Module Config
             Return CheckDir(Path.Combine(UserAppDataPath, "DownloadTemp"))
         End Get
     End Property
+    ''' <summary>
+    ''' The file-dialog filter for the media files the program takes.
+    ''' </summary>
+    Public ReadOnly Property filter As String
+        Get
+            Dim patterns As String = String.Join(";", Func.extNameAll.Select(Function(x) "*" & x))
+            Return String.Format("({0})|{0}|(*.*)|*.*", patterns)
+        End Get
+    End Property
     Public ReadOnly Property dirLanguage As String
         Get
             Return Path.Combine(Application.StartupPath, "Lang")
@@ -154,9 +163,9 @@ Public Module Config
     Public SearchShowPanel As Boolean = True
     Public SearchPaenlHeight As Integer = 0
 
-    Public YouTubeVideoFormat As Integer = 0
-    Public DailymotionVideoFormat As Integer = 0
-    Public VimeoVideoFormat As Integer = 0
+    Public YouTubeVideoFormat As GarvoVia.YouTubeVideoFormat = 0
+    Public DailymotionVideoFormat As GarvoVia.DailymotionVideoFormat = 0
+    Public VimeoVideoFormat As GarvoVia.VimeoVideoFormat = 0
     Public YoukuVideoFormat As Integer = 0
     Public VevoVideoFormat As Integer = 0
     Public YouTubeHDResolution As String = "720P"

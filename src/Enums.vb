@@ -62,6 +62,8 @@ Public Enum DownloadStatus
     [Error]
     Waitting
     Converting
+    Failed
+    Deleting
 End Enum
 Public Enum LastMenu
     Trim
@@ -127,6 +129,9 @@ Public Enum iTunesStatus
     Complete
     [Error]
     Waitting
+    EditVideo
+    Pause
+    Completed = Complete
 End Enum
 Public Enum AppVersionType
     ''' <summary>

@@ -47,7 +47,7 @@ Module Func
     Public ACA As ZenvitorCoreAudio.ZenvitorCoreAudio.CoreAudio = Nothing
     Public ASR As AudioSoundRecorder.AudioSoundRecorder
     Public hasRecordedVideoOrAudio As Boolean = False
-    Public myReport As ZenvitorCommUtilities.ZenvitorReport
+    Public myReport As Global.Zenvitor.CommUtilities.Report
     Public DetectedNewVersion As Boolean = False
     Public AV As GarvoVia.GarvoVia
 

@@ -17,7 +17,7 @@ Public Module Tools
     Public Sub log(ByVal msg As String, Optional ByVal catherException As Boolean = False)
         Try
             SyncLock lockLog
-                File.AppendAllText(Config.filelog, String.Format("[{0:yyyy-MM-dd HH:mm:ss}]{1} {2}{3}", Now, If(catherException, " [Exception]", ""), msg, vbCrLf))
+                File.AppendAllText(Config.filelog, String.Format("[{0:yyyy-MM-dd HH:mm:ss}] {1}{2}", Now, msg, vbCrLf))
             End SyncLock
         Catch ex As Exception
         End Try
@@ -74,6 +74,27 @@ Public Module Tools
 
 #Region "Sounds and window shadow"
     Public Class PlaySound
+        ''' <summary>
+        ''' A 440 Hz tone, looped until My.Computer.Audio.Stop, for the sound-device test.
+        ''' </summary>
+        Public Shared Sub Test()
+            Try
+                Const rate As Integer = 22050
+                Dim ms As New MemoryStream
+                Using w As New BinaryWriter(ms, Encoding.ASCII, True)
+                    w.Write(Encoding.ASCII.GetBytes("RIFF")) : w.Write(36 + rate * 2) : w.Write(Encoding.ASCII.GetBytes("WAVEfmt "))
+                    w.Write(16) : w.Write(CShort(1)) : w.Write(CShort(1)) : w.Write(rate) : w.Write(rate * 2) : w.Write(CShort(2)) : w.Write(CShort(16))
+                    w.Write(Encoding.ASCII.GetBytes("data")) : w.Write(rate * 2)
+                    For i As Integer = 0 To rate - 1
+                        w.Write(CShort(Math.Sin(2 * Math.PI * 440 * i / rate) * 8000))
+                    Next
+                End Using
+                ms.Position = 0
+                My.Computer.Audio.Play(ms, AudioPlayMode.BackgroundLoop)
+            Catch ex As Exception
+                Tools.log(ex.ToString, True)
+            End Try
+        End Sub
         Public Shared Sub Question()
             Media.SystemSounds.Question.Play()
         End Sub
@@ -90,6 +111,123 @@ Public Module Tools
         Public Shared Sub SetShadow(ByVal hWnd As IntPtr)
         End Sub
         Public Shared Sub CancelShadow(ByVal hWnd As IntPtr)
+        End Sub
+    End Class
+#End Region
+
+#Region "Child processes"
+    ''' <summary>
+    ''' Ends the helper programs this program started, by their names.
+    ''' </summary>
+    Public Class Kill
+        Private Shared Function ParentId(ByVal pid As Integer) As Integer
+            Dim stat As String = File.ReadAllText("/proc/" & pid & "/stat")
+            Return CInt(stat.Substring(stat.LastIndexOf(")") + 2).Split(" "c)(1))
+        End Function
+
+        Private Shared Sub KillChildren(ByVal ParamArray names As String())
+            Dim self As Integer = Process.GetCurrentProcess.Id
+            For Each p As Process In Process.GetProcesses
+                Try
+                    If names.Contains(p.ProcessName, StringComparer.OrdinalIgnoreCase) AndAlso (Environment.OSVersion.Platform <> PlatformID.Unix OrElse ParentId(p.Id) = self) Then p.Kill()
+                Catch ex As Exception
+                End Try
+            Next
+        End Sub
+
+        Public Shared Sub MPlayer()
+            KillChildren("mplayer", Path.GetFileNameWithoutExtension(Func.MplayerName))
+        End Sub
+        Public Shared Sub FFmpeg()
+            KillChildren("ffmpeg", Path.GetFileNameWithoutExtension(Func.FFMpegName), Path.GetFileNameWithoutExtension(Func.AMVConverter))
+        End Sub
+        Public Shared Sub Mencoder()
+            KillChildren("mencoder", Path.GetFileNameWithoutExtension(Func.MencoderName))
+        End Sub
+        Public Shared Sub MKVMerge()
+            KillChildren("mkvmerge", Path.GetFileNameWithoutExtension(Func.MKVMergeName))
+        End Sub
+        Public Shared Sub All()
+            MPlayer()
+            FFmpeg()
+            Mencoder()
+            MKVMerge()
+            KillChildren("rtmpdump", "rtmpsrv", "wget", Path.GetFileNameWithoutExtension(Func.RTMPDump), Path.GetFileNameWithoutExtension(Func.RTMPSrv), Path.GetFileNameWithoutExtension(Func.WGET))
+        End Sub
+    End Class
+#End Region
+
+#Region "Media and capture defaults"
+    Public Function CheckMediaFileType(ByVal mi As MediaInfoWrapper.MediaInfo) As Zenvitor.Mplayer.MediaFileType
+        If mi.VideoCount > 0 AndAlso mi.AudioCount > 0 Then Return Zenvitor.Mplayer.MediaFileType.BothVideoAndAudio
+        If mi.VideoCount > 0 Then Return Zenvitor.Mplayer.MediaFileType.VideoOnly
+        If mi.AudioCount > 0 Then Return Zenvitor.Mplayer.MediaFileType.AudioOnly
+        Return Zenvitor.Mplayer.MediaFileType.Invalid
+    End Function
+
+    Public Function GetDefaultPlaybakDevice() As String
+        Return "Default"
+    End Function
+
+    ''' <summary>
+    ''' The screen recorder's default codecs: the first video and audio codec, and a 128 kbps
+    ''' format of that audio codec.
+    ''' </summary>
+    Public Class GetDefault
+        Public Shared Function GetDefault_AudioFormat(ByVal cap As BytescoutScreenCapturingLib.CapturerClass, ByVal audioCodecIndex As Integer) As Integer
+            cap.CurrentWMVAudioCodec = audioCodecIndex
+            For i As Integer = 0 To cap.WMVAudioFormatCount - 1
+                If cap.GetWMVAudioFormatDescription(i).Contains("128 kbps") Then Return i
+            Next
+            Return 0
+        End Function
+
+        Public Shared Function GetDefault_VideoAudioCodec_AudioFormat(ByVal cap As BytescoutScreenCapturingLib.CapturerClass) As SortedList
+            Dim list As New SortedList
+            list("video_codec") = If(cap.WMVVideoCodecsCount > 0, cap.GetWMVVideoCodecName(0), "")
+            list("audio_codec") = 0
+            list("audio_format") = GetDefault_AudioFormat(cap, 0)
+            Return list
+        End Function
+    End Class
+#End Region
+
+#Region "Search cache"
+    ''' <summary>
+    ''' Keeps the search results shown in PanelSearchResult across restarts.
+    ''' </summary>
+    Public Class Cache
+        Public Shared Property PanelSearchResult As Panel
+
+        Private Shared ReadOnly Property fileCacheSearch As String
+            Get
+                Return Path.Combine(Config.UserAppDataPath, "search_cache.xml")
+            End Get
+        End Property
+
+        Public Shared Function LoadCacheSearch() As GarvoVia.SearchInfo.VideoEntry()
+            Try
+                If Not File.Exists(fileCacheSearch) Then Return Nothing
+                Using fs As New FileStream(fileCacheSearch, FileMode.Open, FileAccess.Read)
+                    Return CType(New Xml.Serialization.XmlSerializer(GetType(GarvoVia.SearchInfo.VideoEntry())).Deserialize(fs), GarvoVia.SearchInfo.VideoEntry())
+                End Using
+            Catch ex As Exception
+                Tools.log(ex.ToString, True)
+                Return Nothing
+            End Try
+        End Function
+
+        Public Shared Sub SaveCacheSearch()
+            Try
+                If PanelSearchResult Is Nothing Then Return
+                Dim entries As GarvoVia.SearchInfo.VideoEntry() = (From c In PanelSearchResult.Controls.OfType(Of SearchItem)() Where c.VideoEntry IsNot Nothing Select c.VideoEntry).ToArray
+                Dim xs As New Xml.Serialization.XmlSerializer(GetType(GarvoVia.SearchInfo.VideoEntry()))
+                Using fs As New FileStream(fileCacheSearch, FileMode.Create)
+                    xs.Serialize(fs, entries)
+                End Using
+            Catch ex As Exception
+                Tools.log(ex.ToString, True)
+            End Try
         End Sub
     End Class
 #End Region
@@ -117,6 +255,27 @@ Public Module Tools
         Catch ex As Exception
             Tools.log(ex.ToString, True)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' The system's sound settings: the PulseAudio volume control off Windows.
+    ''' </summary>
+    Public Sub OpenSystemAudioControlPanl()
+        Try
+            If Environment.OSVersion.Platform = PlatformID.Unix Then
+                Process.Start("pavucontrol")
+            Else
+                Process.Start("control.exe", "mmsys.cpl")
+            End If
+        Catch ex As Exception
+            Tools.log(ex.ToString, True)
+        End Try
+    End Sub
+
+    Public Sub ShowFileInformation(ByVal fullName As String)
+        Using w As New frmFileInfomation(fullName)
+            w.ShowDialog()
+        End Using
     End Sub
 
     Public Sub Buy()

@@ -85,7 +85,7 @@ Partial Class ctl_VideoDownload
         '
         'imageListDownload
         '
-        Me.imageListDownload.ImageStream = CType(resources.GetObject("imageListDownload.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.imageListDownload.Images.AddRange(New System.Drawing.Image() {My.Resources.Resources.Download_Requesting, My.Resources.Resources.download_downloading, My.Resources.Resources.download_complete, My.Resources.Resources.download_pause, My.Resources.Resources.dowload_error, My.Resources.Resources.download_wait, My.Resources.Resources.convert_converting})
         Me.imageListDownload.TransparentColor = System.Drawing.Color.Transparent
         Me.imageListDownload.Images.SetKeyName(0, "Download_Requesting.png")
         Me.imageListDownload.Images.SetKeyName(1, "download_downloading.png")

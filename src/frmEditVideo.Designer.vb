@@ -151,7 +151,7 @@ Partial Class frmEditVideo
         '
         Me.SplitContainer1.Panel2.Controls.Add(Me.PanelBG)
         Me.SplitContainer1.Size = New System.Drawing.Size(896, 685)
-        Me.SplitContainer1.SplitterDistance = 634
+        Me.SplitContainer1.SplitterDistance = 560
         Me.SplitContainer1.SplitterWidth = 1
         Me.SplitContainer1.TabIndex = 0
         '
@@ -1235,4 +1235,64 @@ Partial Class frmEditVideo
         Me.PerformLayout()
 
     End Sub
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents PanelControl As System.Windows.Forms.Panel
+    Friend WithEvents lblPlayedTime As System.Windows.Forms.Label
+    Friend WithEvents btnStopPlay As System.Windows.Forms.Button
+    Friend WithEvents TrackBarVolume As System.Windows.Forms.TrackBar
+    Friend WithEvents btnVolume As System.Windows.Forms.Button
+    Friend WithEvents player_trackbar As StreamingVideoRecorder.ctl_trimbar
+    Friend WithEvents btnStartPlay As System.Windows.Forms.Button
+    Friend WithEvents PanelBG As System.Windows.Forms.Panel
+    Friend WithEvents PanelRight As System.Windows.Forms.Panel
+    Friend WithEvents TabControlActions As System.Windows.Forms.TabControl
+    Friend WithEvents TabPageTrim As System.Windows.Forms.TabPage
+    Friend WithEvents PanelTrim As System.Windows.Forms.Panel
+    Friend WithEvents btnResetTrim As System.Windows.Forms.Button
+    Friend WithEvents dtpTrimEndTime As System.Windows.Forms.DateTimePicker
+    Friend WithEvents dtpTrimStartTime As System.Windows.Forms.DateTimePicker
+    Friend WithEvents lblTrimDuration As System.Windows.Forms.Label
+    Friend WithEvents lblDuration As System.Windows.Forms.Label
+    Friend WithEvents btnPlaySelection As System.Windows.Forms.Button
+    Friend WithEvents lblTrimStartTime As System.Windows.Forms.Label
+    Friend WithEvents lblTrimEndTime As System.Windows.Forms.Label
+    Friend WithEvents cbTrim As System.Windows.Forms.CheckBox
+    Friend WithEvents TabPageCrop As System.Windows.Forms.TabPage
+    Friend WithEvents PanelCrop As System.Windows.Forms.Panel
+    Friend WithEvents btnResetCrop As System.Windows.Forms.Button
+    Friend WithEvents lblTopMargin As System.Windows.Forms.Label
+    Friend WithEvents lblOriginalSize As System.Windows.Forms.Label
+    Friend WithEvents lblLeftMargin As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents lblCropAreaSize As System.Windows.Forms.Label
+    Friend WithEvents lblPositionCropArea As System.Windows.Forms.Label
+    Friend WithEvents lblOrginalSize As System.Windows.Forms.Label
+    Friend WithEvents TabPageEffects As System.Windows.Forms.TabPage
+    Friend WithEvents btnResetEffect As System.Windows.Forms.Button
+    Friend WithEvents PictureBox4 As System.Windows.Forms.PictureBox
+    Friend WithEvents lblAudioDelayTips As System.Windows.Forms.Label
+    Friend WithEvents lblDelay As System.Windows.Forms.Label
+    Friend WithEvents PictureBox3 As System.Windows.Forms.PictureBox
+    Friend WithEvents lblContrast As System.Windows.Forms.Label
+    Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+    Friend WithEvents lblBrightness As System.Windows.Forms.Label
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents lblSaturation As System.Windows.Forms.Label
+    Friend WithEvents TabPageSubtitles As System.Windows.Forms.TabPage
+    Friend WithEvents llCodePageHelp As System.Windows.Forms.LinkLabel
+    Friend WithEvents lblSubtitlePos As System.Windows.Forms.Label
+    Friend WithEvents lblCodePage As System.Windows.Forms.Label
+    Friend WithEvents lblSubtitleSize As System.Windows.Forms.Label
+    Friend WithEvents lblSubtitleDelay As System.Windows.Forms.Label
+    Friend WithEvents lblFontName As System.Windows.Forms.Label
+    Friend WithEvents PanelLeftMenu As System.Windows.Forms.Panel
+    Friend WithEvents Ctl_options_menu_Subtitle As StreamingVideoRecorder.ctl_options_menu
+    Friend WithEvents Ctl_options_menu_Effect As StreamingVideoRecorder.ctl_options_menu
+    Friend WithEvents Ctl_options_menu_Crop As StreamingVideoRecorder.ctl_options_menu
+    Friend WithEvents Ctl_options_menu_Trim As StreamingVideoRecorder.ctl_options_menu
+    Friend WithEvents cbKeepAspect As System.Windows.Forms.CheckBox
+    Friend WithEvents btnOK As StreamingVideoRecorder.UC_Button
+    Friend WithEvents btnCancel As StreamingVideoRecorder.UC_Button
+    Friend WithEvents Commform1 As StreamingVideoRecorder.commform
+    Friend WithEvents llDownloadVideoEditor As System.Windows.Forms.LinkLabel
 End Class

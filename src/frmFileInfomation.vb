@@ -61,7 +61,7 @@ Public Class frmFileInfomation
             ' SetText rejects an empty string, so when nothing was read the copy fails here and no
             ' message appears.
             My.Computer.Clipboard.SetText(RichTextBox1.Text)
-            MsgBox(Lang.commCopiedToClipboard, MsgBoxStyle.Information, App.Name)
+            Interaction.MsgBox(Lang.commCopiedToClipboard, MsgBoxStyle.Information, App.Name)
         Catch ex As Exception
         End Try
     End Sub

@@ -657,7 +657,7 @@ Partial Class frmOptions
         '
         'imaglistTestButton
         '
-        Me.imaglistTestButton.ImageStream = CType(resources.GetObject("imaglistTestButton.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.imaglistTestButton.Images.AddRange(New System.Drawing.Image() {My.Resources.Resources.recording_play, My.Resources.Resources.recording_stop})
         Me.imaglistTestButton.TransparentColor = System.Drawing.Color.Transparent
         Me.imaglistTestButton.Images.SetKeyName(0, "recording_play.png")
         Me.imaglistTestButton.Images.SetKeyName(1, "recording_stop.png")

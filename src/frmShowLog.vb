@@ -12,7 +12,7 @@ Public Class frmShowLog
             ' Any failure here is swallowed silently, so no message is shown and nothing is
             ' logged.
             My.Computer.Clipboard.SetText(Me.rtbLog.Text)
-            MsgBox(Lang.commCopiedToClipboard, MsgBoxStyle.Information, App.Name)
+            Interaction.MsgBox(Lang.commCopiedToClipboard, MsgBoxStyle.Information, App.Name)
         Catch ex As Exception
         End Try
     End Sub

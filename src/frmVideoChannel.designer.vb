@@ -171,7 +171,7 @@ Partial Class frmVideoChannel
         '
         'imageList
         '
-        Me.imageList.ImageStream = CType(resources.GetObject("imageList.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.imageList.Images.AddRange(New System.Drawing.Image() {My.Resources.Resources.locked, My.Resources.Resources.convert_complete1})
         Me.imageList.TransparentColor = System.Drawing.Color.Transparent
         Me.imageList.Images.SetKeyName(0, "locked.png")
         Me.imageList.Images.SetKeyName(1, "convert_complete1.png")

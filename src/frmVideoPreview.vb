@@ -50,7 +50,7 @@ Public Class frmVideoPreview
         ' Empty entries and those starting with "Exception:" or "Error:" are fetched again, so a
         ' failed request is retried on the next call instead of being served from the cache.
         If result = "" Or result.StartsWith("Exception:") Or result.StartsWith("Error:") Then
-            result = EasyHttp.Send(url, "", EasyHttp.HTTPMethod.GET, "")
+            result = EasyHttp.Send(url, "", EasyHttp.HTTPMethod.HTTP_GET, "")
         End If
 
         ' Add or overwrite, so each url keeps one entry. A failed result is still stored, but the

@@ -122,7 +122,7 @@ Partial Class frmiTunes
         '
         'ImageList_Convert
         '
-        Me.ImageList_Convert.ImageStream = CType(resources.GetObject("ImageList_Convert.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.ImageList_Convert.Images.AddRange(New System.Drawing.Image() {My.Resources.Resources.convert_converting, My.Resources.Resources.convert_complete, My.Resources.Resources.convert_error, My.Resources.Resources.convert_wait})
         Me.ImageList_Convert.TransparentColor = System.Drawing.Color.Transparent
         Me.ImageList_Convert.Images.SetKeyName(0, "convert_converting.png")
         Me.ImageList_Convert.Images.SetKeyName(1, "convert_complete.png")

@@ -391,6 +391,12 @@ Public Class frmiTunes
         Me.Close()
     End Sub
 
+    Private Sub frmiTunes_Load(ByVal sender As Object, ByVal e As EventArgs)
+        ChangeLanguageText()
+        iTunesIsAvailable = iTunes.TransferiTunes.iTunesApp IsNot Nothing
+        RefreshiTunesInfo()
+    End Sub
+
     Private Sub RefreshiTunesInfo()
         Try
             ' Nothing is shown until the library application object exists.

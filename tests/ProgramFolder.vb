@@ -7,7 +7,7 @@ Public Module ProgramFolder
 
     Public Sub Prepare()
         If done Then Return
-        Dim source As String = AppDomain.CurrentDomain.BaseDirectory
+        Dim source As String = Path.GetDirectoryName(GetType(ProgramFolder).Assembly.Location)
         Dim target As String = Windows.Forms.Application.StartupPath
         For Each f As String In Directory.GetFiles(Path.Combine(source, "Lang"))
             Directory.CreateDirectory(Path.Combine(target, "Lang"))

@@ -134,5 +134,15 @@ Namespace My.Resources
         Friend ReadOnly Property vimeo_logo As Bitmap = Blank()
         Friend ReadOnly Property youku_logo As Bitmap = Blank()
         Friend ReadOnly Property youtube_logo As Bitmap = Blank()
+        Friend ReadOnly Property Download_Requesting As Bitmap = Blank()
+        Friend ReadOnly Property download_complete As Bitmap = Blank()
+        Friend ReadOnly Property download_pause As Bitmap = Blank()
+        Friend ReadOnly Property dowload_error As Bitmap = Blank()
+        Friend ReadOnly Property download_wait As Bitmap = Blank()
+        Friend ReadOnly Property locked As Bitmap = Blank()
+        Friend ReadOnly Property convert_complete1 As Bitmap = Blank()
+        Friend ReadOnly Property convert_error As Bitmap = Blank()
+        Friend ReadOnly Property convert_wait As Bitmap = Blank()
+        Friend ReadOnly Property recording_play As Bitmap = Blank()
     End Module
 End Namespace

@@ -78,9 +78,9 @@ Partial Class frmMain
         Me.Panel4 = New System.Windows.Forms.Panel()
         Me.Panel3 = New System.Windows.Forms.Panel()
         Me.PanelContainer = New System.Windows.Forms.Panel()
-        Me.tabDownload = New VideoDownloadCapture.ctl_VideoDownload()
+        Me.tabDownload = New StreamingVideoRecorder.ctl_VideoDownload()
         Me.tabRecord = New VideoDownloadCapture.ctl_ScreenRecord()
-        Me.tabConvert = New VideoDownloadCapture.ctl_VideoConvert()
+        Me.tabConvert = New StreamingVideoRecorder.ctl_VideoConvert()
         Me.btnResize = New System.Windows.Forms.PictureBox()
         Me.picBottom = New System.Windows.Forms.Panel()
         Me.Panel1 = New System.Windows.Forms.Panel()
@@ -593,8 +593,8 @@ Partial Class frmMain
         Me.tabRecord.isRestartedBySilience = False
         Me.tabRecord.Location = New System.Drawing.Point(0, 0)
         Me.tabRecord.Name = "tabRecord"
-        Me.tabRecord.PlayingStatus = VideoDownloadCapture.PlayerStatus.Stopped
-        Me.tabRecord.RecStatus = VideoDownloadCapture.RecordingStatus.Stopped
+        Me.tabRecord.PlayingStatus = StreamingVideoRecorder.PlayerStatus.Stopped
+        Me.tabRecord.RecStatus = StreamingVideoRecorder.RecordingStatus.Stopped
         Me.tabRecord.Size = New System.Drawing.Size(872, 509)
         Me.tabRecord.TabIndex = 2
         '
@@ -607,7 +607,7 @@ Partial Class frmMain
         Me.tabConvert.Location = New System.Drawing.Point(0, 0)
         Me.tabConvert.Name = "tabConvert"
         Me.tabConvert.PlayingListViewItem = Nothing
-        Me.tabConvert.PlayingStatus = VideoDownloadCapture.PlayerStatus.Stopped
+        Me.tabConvert.PlayingStatus = StreamingVideoRecorder.PlayerStatus.Stopped
         Me.tabConvert.Size = New System.Drawing.Size(872, 509)
         Me.tabConvert.TabIndex = 1
         '
@@ -785,8 +785,8 @@ Partial Class frmMain
     Friend WithEvents menuTrayStopRecording As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents PanelContainer As System.Windows.Forms.Panel
-    Friend WithEvents tabDownload As VideoDownloadCapture.ctl_VideoDownload
-    Friend WithEvents tabConvert As VideoDownloadCapture.ctl_VideoConvert
+    Friend WithEvents tabDownload As StreamingVideoRecorder.ctl_VideoDownload
+    Friend WithEvents tabConvert As StreamingVideoRecorder.ctl_VideoConvert
     Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ExitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents btn_tabRecord As VideoDownloadCapture.UC_TabButton
