@@ -145,6 +145,7 @@ Partial Public Class ctl_VideoDownload
 
 
             Me.LoadDownloadTask()
+            Me.timerAutoSaveDownloadTask.Enabled = True
 
             Me.txtUrl.Text = App.WebExample
             Me.ChangeToExitSearchStatus()

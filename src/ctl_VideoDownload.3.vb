@@ -416,7 +416,7 @@ nextItem:
     ''' Each pasted URL is queued as a QUERY with an empty title. An exception on one URL stops the
     ''' rest of the batch.
     ''' </summary>
-    Public Sub addBatchUrls()
+    Public Sub addBatchUrls() Handles btnAddBatchURLs.MyClick
         Try
             Dim dlg As New frmAddBatchUrls()
             If dlg.ShowDialog() = System.Windows.Forms.DialogResult.OK Then

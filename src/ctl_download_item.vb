@@ -245,7 +245,7 @@ Public Class ctl_download_item : Inherits ListViewItem
                         ' Restarting the count makes the animation begin at one asterisk.
                         _dashvideoMergeTickCount = 0
                         timerYouTubeDashVideoMerge.Start()
-                    Case DownloadStatus.Paused, DownloadStatus.Failed, DownloadStatus.Deleting
+                    Case DownloadStatus.Paused, DownloadStatus.Error, DownloadStatus.Failed, DownloadStatus.Deleting
                         _timer.Enabled = False
                     Case Else
 
@@ -500,6 +500,26 @@ Public Class ctl_download_item : Inherits ListViewItem
         End If
     End Sub
 
+    ''' <summary>
+    ''' Starts the transfer on its own thread (Downloader) and the one-second timer that shows
+    ''' speed, left and elapsed time. The row goes Requesting, then Downloading, and ends as
+    ''' Complete, Paused or Error.
+    ''' </summary>
+    Public Sub StartDownload()
+        Try
+            clsDownload = New Downloader(Me)
+            ElapsedSeconds = 0
+            Speed = ""
+            Status = DownloadStatus.Requesting
+            _timer.Enabled = True
+            downloadThread = New Thread(AddressOf clsDownload.StartDownload)
+            downloadThread.IsBackground = True
+            downloadThread.Start()
+        Catch ex As Exception
+            log(ex.ToString, True)
+        End Try
+    End Sub
+
     Private Function MoveFile(ByVal oldFile As String, ByVal newFile As String) As Boolean
         ' A missing source counts as moved, so callers then point at a path that may not exist. A
         ' failed move, such as an existing target or a title with invalid path characters, returns
@@ -553,7 +573,7 @@ Public Class ctl_download_item : Inherits ListViewItem
         End If
     End Sub
 
-    Private Sub Debug(ByVal content As String)
+    Friend Sub Debug(ByVal content As String)
         Dim time As String = Now.ToString()
         DownloadLog.Append(time + ": " + content + vbNewLine)
     End Sub
