@@ -159,6 +159,10 @@ Public Module Config
     Public RecordExcludeType As String = ""
     Public RecordRTMPDuration As Integer = 10
     Public RecordSizeKB As Integer = 500
+    ''' <summary>
+    ''' The port of the stream recorder's proxy on 127.0.0.1.
+    ''' </summary>
+    Public RecordProxyPort As Integer = 8888
     Public SearchDuration As Integer = 0
     Public SearchShowPanel As Boolean = True
     Public SearchPaenlHeight As Integer = 0

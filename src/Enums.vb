@@ -14,6 +14,18 @@ Public Enum ButtonStatus
     RightUp
     None
 End Enum
+Public Enum SizeGrip
+    None
+    All
+    TopLeft
+    TopRight
+    BottomLeft
+    BottomRight
+    Top
+    Bottom
+    Left
+    Right
+End Enum
 Public Enum DownloadAction
     StopAndDelete
     PauseAndCutOff
@@ -129,9 +141,6 @@ Public Enum iTunesStatus
     Complete
     [Error]
     Waitting
-    EditVideo
-    Pause
-    Completed = Complete
 End Enum
 Public Enum AppVersionType
     ''' <summary>

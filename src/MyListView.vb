@@ -132,14 +132,25 @@ Public Class MyListView
 
     Private Sub PlaceEmbeddedControl(ByVal ec As EmbeddedControl, ByVal viewArea As Rectangle)
         Dim c As Control = ec.Control
-        If ec.Column >= Me.Columns.Count OrElse ec.Column >= ec.Item.SubItems.Count Then
+        If ec.Column >= Me.Columns.Count Then
             c.Location = ParkedLocation
             Exit Sub
         End If
 
-        Dim rc As Rectangle = ec.Item.SubItems(ec.Column).Bounds
-        ' On Windows the first sub-item reports the bounds of the whole row.
-        If ec.Column = 0 Then rc.Width = Me.Columns(0).Width
+        Dim rc As Rectangle
+        If ec.Column < ec.Item.SubItems.Count Then
+            rc = ec.Item.SubItems(ec.Column).Bounds
+            ' On Windows the first sub-item reports the bounds of the whole row.
+            If ec.Column = 0 Then rc.Width = Me.Columns(0).Width
+        Else
+            ' A cell the row has no sub-item for (the iTunes rows end before Progress) lies
+            ' under its column header, from the row's left edge.
+            Dim x As Integer = ec.Item.Bounds.Left
+            For i As Integer = 0 To ec.Column - 1
+                x += Me.Columns(i).Width
+            Next
+            rc = New Rectangle(x, ec.Item.Bounds.Top, Me.Columns(ec.Column).Width, ec.Item.Bounds.Height)
+        End If
 
         ' One pixel is kept free on each side so the grid lines stay visible.
         rc.Inflate(-1, -1)

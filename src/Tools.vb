@@ -258,7 +258,8 @@ Public Module Tools
     End Sub
 
     ''' <summary>
-    ''' The system's sound settings: the PulseAudio volume control off Windows.
+    ''' The system's sound settings: the PulseAudio volume control off Windows. Where that program
+    ''' cannot be started, a message says why.
     ''' </summary>
     Public Sub OpenSystemAudioControlPanl()
         Try
@@ -269,6 +270,7 @@ Public Module Tools
             End If
         Catch ex As Exception
             Tools.log(ex.ToString, True)
+            Tools.MsgBox.Show(ex.Message, MsgboxType.Critical, False)
         End Try
     End Sub
 

@@ -346,8 +346,8 @@ Public Class ctl_VideoConvert
                 fileExt = System.IO.Path.GetExtension(FileName).ToLower
                 For Each ext As String In Func.extNameAll
                     If fileExt = ext Then
-                        ReDim Preserve AddFiles_FileNames(i)
-                        AddFiles_FileNames(i) = FileName
+                        ReDim Preserve AddFiles_FileNames(If(AddFiles_FileNames Is Nothing, 0, AddFiles_FileNames.Length))
+                        AddFiles_FileNames(AddFiles_FileNames.Length - 1) = FileName
                     End If
                 Next
             Next
@@ -431,7 +431,7 @@ Public Class ctl_VideoConvert
         Catch ex As Exception
             Tools.log(ex.ToString, True)
             Me.Invoke(DoSomething, "close_loading_files_window", Nothing)
-            Me.Invoke(DoSomething, "show_loading_files_error_window", ex.Message)
+            Me.Invoke(DoSomething, "show_error_window", ex.Message)
         End Try
     End Sub
 
@@ -825,6 +825,7 @@ Public Class ctl_VideoConvert
                     End Try
                 Case "show_error_window"
                     Dim ErrorMessage As String = Args.ToString
+                    Tools.MsgBox.Show(ErrorMessage, MsgboxType.Critical, False)
                 Case "show_shutdown_window_after_converting"
                     Try
                         frmMain.ActiveMe()

@@ -82,6 +82,8 @@ Partial Public Class ctl_VideoDownload
     End Sub
 
     Public Sub InitRecommendVideoChannelComboBox()
+        ' Called from Init too, whose isInit it must leave set.
+        Dim wasInit As Boolean = isInit
         Try
             isInit = True
 
@@ -105,7 +107,7 @@ Partial Public Class ctl_VideoDownload
                 .SelectedIndex = 0
             End With
 
-            isInit = False
+            isInit = wasInit
         Catch ex As Exception
             Tools.log(ex.ToString(), True)
         End Try
@@ -127,7 +129,7 @@ Partial Public Class ctl_VideoDownload
             If Not pEntrys Is Nothing Then
                 Dim si As New SearchInfo
                 si.Entrys = pEntrys
-                Me.Invoke(DoSomething, New Object() {"add_search_videos_into_panel", si})
+                Me.Do_Something("add_search_videos_into_panel", si)
             End If
 
             Me.Init_Download()
@@ -213,9 +215,11 @@ Partial Public Class ctl_VideoDownload
         End Try
     End Sub
 
-    Private Sub AutoAjustListviewColumeWidth()
+    Private Sub AutoAjustListviewColumeWidth() Handles Me.Resize, lvDownload.Resize
         Try
             With Me.lvDownload
+                ' The list resizes in InitializeComponent, before Init_Download adds the columns.
+                If .Columns.Count < 8 Then Exit Sub
                 ' The list width is shared out after subtracting the six fixed columns and a
                 ' 20-pixel margin. Two thirds go to the file name and one third to the progress
                 ' bar. For example, a 900-pixel list with the default widths gives 900 - 465 - 20

@@ -433,12 +433,11 @@ nextItem:
     End Sub
 
     ''' <summary>
-    ''' Uses the hit recorded by the last double-click. If that missed every row, Item is Nothing
-    ''' and the exception is only logged.
+    ''' Edits the name of the selected row in place.
     ''' </summary>
     Private Sub Start_Rename()
         Try
-
+            If lvDownload.SelectedItems.Count > 0 Then hitinfo = New ListViewHitTestInfo(lvDownload.SelectedItems(0), Nothing, ListViewHitTestLocations.Label) Else hitinfo = Nothing
             If (Not hitinfo Is Nothing) Then
                 Dim si As ListViewItem.ListViewSubItem = hitinfo.Item.SubItems(1)
                 ' Column 1 holds the file name; its old text is kept in Tag before editing.
@@ -474,7 +473,7 @@ nextItem:
                 Dim ext As String = Path.GetExtension(tempitem.FullName)
                 ' Keeps the folder and extension. Example: "D:\dl\clip.mp4" renamed to "talk"
                 ' gives "D:\dl\talk.mp4".
-                Dim newFullName As String = Directory.GetParent(tempitem.FullName).ToString & "\" & newName & ext
+                Dim newFullName As String = Path.Combine(Directory.GetParent(tempitem.FullName).ToString, newName & ext)
                 If File.Exists(newFullName) Then
                     toolTips.Show(Lang.commSameNameError, editbox, 3000)
                     ' On a name clash the box stays open so the user can correct the text.
@@ -532,7 +531,7 @@ nextItem:
         hitinfo = lvDownload.HitTest(e.X, e.Y)
     End Sub
 
-    Private Sub RenameToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RenameToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuRename.Click
         Start_Rename()
     End Sub
 

@@ -9,8 +9,8 @@ Public Delegate Sub Add2ConvertEventHandler(ByVal fullName As String())
 
 ''' <summary>
 ''' The members of the download tab that frmMain and the other parts call and that none of them
-''' defines: the stream recorder switch, the mouse wheel, and the entry points of the download
-''' engine and of the search.
+''' defines: the mouse wheel, and the entry points of the download engine and of the search (the
+''' stream recorder is in ctl_VideoDownload.Recorder.vb).
 ''' </summary>
 Partial Public Class ctl_VideoDownload
     Inherits UserControl
@@ -19,56 +19,6 @@ Partial Public Class ctl_VideoDownload
     ''' Shape of the UI actions a worker thread hands to Do_Something through Invoke.
     ''' </summary>
     Private Delegate Sub delegateDoSomething(ByVal ActionType As String, ByVal Args As Object)
-
-#Region "Stream recorder"
-
-    ''' <summary>
-    ''' Whether the running recorder decrypts HTTPS. frmMain restarts the recorder when
-    ''' Config.RecordDecryptHTTPS no longer matches it.
-    ''' </summary>
-    Public Property isFiddlerMonitorHTTPS As Boolean = False
-
-    ''' <summary>
-    ''' Turns the stream recorder on. The recorder itself comes with a later issue; until then only
-    ''' the state is kept.
-    ''' </summary>
-    Public Sub StartRecord()
-        Try
-            isFiddlerMonitorHTTPS = Config.RecordDecryptHTTPS
-            isCapturing = True
-        Catch ex As Exception
-            Tools.log(ex.ToString, True)
-        End Try
-    End Sub
-
-    ''' <summary>
-    ''' Turns the stream recorder off. A second call finds it off and changes nothing.
-    ''' </summary>
-    Public Sub StopRecord()
-        Try
-            If Not isCapturing Then Exit Sub
-            isCapturing = False
-        Catch ex As Exception
-            Tools.log(ex.ToString, True)
-        End Try
-    End Sub
-
-    ''' <summary>
-    ''' Restarts a running recorder so it takes up changed settings (Config.RecordDecryptHTTPS).
-    ''' A recorder that is off stays off; it reads the settings when it is next started.
-    ''' </summary>
-    Public Sub restartRecorder()
-        Try
-            If isCapturing Then
-                StopRecord()
-                StartRecord()
-            End If
-        Catch ex As Exception
-            Tools.log(ex.ToString, True)
-        End Try
-    End Sub
-
-#End Region
 
 #Region "Mouse wheel"
 

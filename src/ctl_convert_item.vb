@@ -259,7 +259,8 @@ Public Class ctl_convert_item
             Dim changed As Boolean = (_selected <> value)
             _selected = value
             Me.BackColor = If(value, _colorSelected, _colorNormal)
-            If changed Then RaiseEvent SelectedChanged(Me, value)
+            ' Only a row becoming selected is reported: the tab answers by clearing the others.
+            If changed AndAlso value Then RaiseEvent SelectedChanged(Me, value)
         End Set
     End Property
 
@@ -406,6 +407,30 @@ Public Class ctl_convert_item
         cmsSubtitle.Items.Add(New ctl_menu_item(Lang.btnAddSubtitle, ctl_menu_item.ToolStripMenuItemEventType.audio_subtitle))
         ' A subtitle is drawn into the picture, so a file without video has none.
         llSubtitle.Enabled = (MediaFileType <> Mplayer.MediaFileType.AudioOnly)
+    End Sub
+
+    ''' <summary>
+    ''' Shows the item's Audio and Subtitle in its two links and menus, after the video editor
+    ''' has set them.
+    ''' </summary>
+    Friend Sub ShowAudioAndSubtitle()
+        For Each mi As ctl_menu_item In cmsAudio.Items
+            If (Not Audio.Enabled AndAlso mi.EventType = ctl_menu_item.ToolStripMenuItemEventType.audio_no) OrElse
+               (Audio.Enabled AndAlso mi.EventType = ctl_menu_item.ToolStripMenuItemEventType.audio_item AndAlso CInt(mi.Tag) = Audio.AudioID) Then
+                ChooseAudio(mi)
+                Exit For
+            End If
+        Next
+        If Not Subtitle.Enabled Then
+            llSubtitle.Tag = "no"
+            llSubtitle.Text = Lang.btnNoSubtitle
+        ElseIf Subtitle.UseSubtitleID Then
+            llSubtitle.Tag = "track"
+            llSubtitle.Text = String.Format("{0}: {1}", Subtitle.SubtitleID + 1, If(MediaInfo IsNot Nothing AndAlso Subtitle.SubtitleID < MediaInfo.TextCount, MediaInfo.Text(Subtitle.SubtitleID).Format, ""))
+        Else
+            llSubtitle.Tag = "file"
+            llSubtitle.Text = Path.GetFileName(Subtitle.SubtitleFile)
+        End If
     End Sub
 
     Private Sub ChooseAudio(ByVal item As ctl_menu_item)

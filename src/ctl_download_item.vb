@@ -552,7 +552,7 @@ Public Class ctl_download_item : Inherits ListViewItem
         If newName <> oldName Then
             ' Renamed is set before the move, so it stays True even if the move fails.
             Renamed = True
-            newTempFile = Directory.GetParent(FullName).ToString + "\" + newName + ext
+            newTempFile = Path.Combine(Directory.GetParent(FullName).ToString, newName + ext)
             If (File.Exists(FullName)) Then
                 If MoveFile(FullName, newTempFile) Then
                     FullName = newTempFile
@@ -564,8 +564,8 @@ Public Class ctl_download_item : Inherits ListViewItem
                 ' FullName, not the temp folder.
                 Dim newFullFile As String = newTempFile + ".temp"
                 If (MoveFile(TempName, newFullFile)) Then
+                    FullName = newFullFile.Substring(0, newFullFile.LastIndexOf("."))
                     TempName = newFullFile
-                    FullName = TempName.Substring(0, TempName.LastIndexOf("."))
                 Else
                     _needDetectChangeFileName = True
                 End If

@@ -62,11 +62,9 @@ Public Class ctl_itunes_item : Inherits ListViewItem
             ' The image list order must match the iTunesStatus numeric values.
             Me.ImageIndex = CInt(_status)
             Select Case _status
-                Case iTunesStatus.Completed
-                    ' ProgressBar must be assigned before Completed is set.
+                Case iTunesStatus.Complete
+                    ' ProgressBar must be assigned before Complete is set.
                     Me.ProgressBar.Value = Me.ProgressBar.Maximum
-                Case iTunesStatus.EditVideo
-                Case iTunesStatus.Pause
                 Case iTunesStatus.Waitting
             End Select
         End Set

@@ -216,15 +216,34 @@ Public Class ctl_player
         Return New Rectangle(CInt(cInfo.Left * sx), CInt(cInfo.Top * sy), CInt(cInfo.Width * sx), CInt(cInfo.Height * sy))
     End Function
 
+    ''' <summary>
+    ''' The four edges of the crop rectangle. They are child windows of the video panel, so the
+    ''' picture the player draws into the panel stays under them.
+    ''' </summary>
+    Private _cropEdges As Panel() = Nothing
+
     Private Sub panelVideo_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles panelVideo.Paint
         Try
-            If Not _showCrop Then Exit Sub
+            If _cropEdges Is Nothing Then
+                _cropEdges = New Panel() {New Panel, New Panel, New Panel, New Panel}
+                For Each edge As Panel In _cropEdges
+                    edge.BackColor = Color.Yellow
+                    edge.Visible = False
+                    panelVideo.Controls.Add(edge)
+                Next
+            End If
             Dim r As Rectangle = CropToPanel()
-            If r.Width <= 0 OrElse r.Height <= 0 Then Exit Sub
-            Using pen As New Pen(Color.Yellow, 2)
-                pen.DashStyle = Drawing2D.DashStyle.Dash
-                e.Graphics.DrawRectangle(pen, r.X, r.Y, Math.Max(1, r.Width - 1), Math.Max(1, r.Height - 1))
-            End Using
+            Dim show As Boolean = _showCrop AndAlso r.Width > 0 AndAlso r.Height > 0
+            If show Then
+                r.Intersect(New Rectangle(0, 0, panelVideo.Width, panelVideo.Height))
+                _cropEdges(0).Bounds = New Rectangle(r.X, r.Y, r.Width, 2)
+                _cropEdges(1).Bounds = New Rectangle(r.X, r.Bottom - 2, r.Width, 2)
+                _cropEdges(2).Bounds = New Rectangle(r.X, r.Y, 2, r.Height)
+                _cropEdges(3).Bounds = New Rectangle(r.Right - 2, r.Y, 2, r.Height)
+            End If
+            For Each edge As Panel In _cropEdges
+                edge.Visible = show
+            Next
         Catch ex As Exception
             Tools.log(ex.ToString, True)
         End Try

@@ -384,9 +384,7 @@ Partial Public Class frmEditVideo
         ' changed only if it is still running.
         If Not Mplayer Is Nothing Then
             If Not Mplayer.HasExited Then
-                ' CInt rounds a Decimal to the nearest even integer, so a size of 2.5 reaches the
-                ' player as 2 while _subtitle.Size stores 2.5.
-                Mplayer.SubtitleSize(CInt(nudSubtitleSize.Value))
+                Mplayer.SubtitleSize(CDbl(nudSubtitleSize.Value))
             End If
             If Not li Is Nothing Then
                 _subtitle.Size = CDbl(nudSubtitleSize.Value)
@@ -398,10 +396,10 @@ Partial Public Class frmEditVideo
     Private Sub nudSubtitleDelay_ValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles nudSubtitleDelay.ValueChanged
         If Not Mplayer Is Nothing Then
             If Not Mplayer.HasExited Then
-                Mplayer.SubtitleDelay(CInt(nudSubtitleDelay.Value))
+                Mplayer.SubtitleDelay(CDbl(nudSubtitleDelay.Value))
             End If
             If Not li Is Nothing Then
-                _subtitle.Delay = CInt(nudSubtitleDelay.Value)
+                _subtitle.Delay = CDbl(nudSubtitleDelay.Value)
             End If
         End If
     End Sub
@@ -523,6 +521,7 @@ Partial Public Class frmEditVideo
                 .Effect = _effect
                 .Subtitle = _subtitle
                 .Audio = _audio
+                .ShowAudioAndSubtitle()
             End With
             ' Setting DialogResult lets a ShowDialog caller tell OK from Cancel.
             Me.DialogResult = System.Windows.Forms.DialogResult.OK

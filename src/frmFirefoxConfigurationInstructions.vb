@@ -2,6 +2,14 @@ Imports System.Windows.Forms
 
 Public Class frmFirefoxConfigurationInstructions
 
+    ''' <summary>
+    ''' The last step names the recorder's proxy (host:port) to enter.
+    ''' </summary>
+    Public Sub New(ByVal proxyAddress As String)
+        InitializeComponent()
+        Label7.Text = "6. Set a manual HTTP proxy: " & proxyAddress & ", as in the following image."
+    End Sub
+
 #Region "Button Click Events"
 
     ''' <summary>

@@ -267,7 +267,7 @@ Partial Public Class frmOptions
         End Try
     End Sub
 
-    Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.MyClick
         Try
             Me.DialogResult = DialogResult.OK
         Catch ex As Exception
@@ -275,7 +275,7 @@ Partial Public Class frmOptions
         End Try
     End Sub
 
-    Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.MyClick
         Try
             DialogResult = Windows.Forms.DialogResult.Cancel
         Catch ex As Exception
@@ -283,7 +283,7 @@ Partial Public Class frmOptions
         End Try
     End Sub
 
-    Private Sub btnBrowseDownloadOutput_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnBrowseDownloadOutput_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowseDownloadOutput.Click
         Try
             Dim strNewFolder As String = ShowFolderBrowserDialog()
             ' An empty result leaves the current path unchanged.
@@ -295,7 +295,7 @@ Partial Public Class frmOptions
         End Try
     End Sub
 
-    Private Sub btnBrowseConvertOutput_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnBrowseConvertOutput_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowseConvertOutput.Click
         Try
             Dim strNewFolder As String = ShowFolderBrowserDialog()
             If strNewFolder <> "" Then
@@ -306,7 +306,7 @@ Partial Public Class frmOptions
         End Try
     End Sub
 
-    Private Sub cmbAudioCodecs_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmbAudioCodecs_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbAudioCodecs.SelectedIndexChanged
         Try
             ' Picking a codec rebuilds the whole format list from Cap, so the entries always
             ' belong to the current codec.
@@ -343,7 +343,7 @@ Partial Public Class frmOptions
         End Try
     End Sub
 
-    Private Sub cbSplit_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cbSplit_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbSplit.CheckedChanged
         Try
             nudSplit.Enabled = cbSplit.Checked
         Catch ex As Exception
@@ -351,7 +351,7 @@ Partial Public Class frmOptions
         End Try
     End Sub
 
-    Private Sub cbSilent_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cbSilent_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbSilent.CheckedChanged
         Try
             ' The split option is only available while silence skipping is on.
             cbSplit.Enabled = cbSilent.Checked
@@ -360,7 +360,7 @@ Partial Public Class frmOptions
         End Try
     End Sub
 
-    Private Sub cbFilter_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cbFilter_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbFilter.CheckedChanged
         Try
             nudFilter.Enabled = cbFilter.Checked
         Catch ex As Exception
@@ -368,7 +368,7 @@ Partial Public Class frmOptions
         End Try
     End Sub
 
-    Private Sub llMoreCursorSettings_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub llMoreCursorSettings_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llMoreCursorSettings.LinkClicked
         Try
             frmOptions_Cursor.ShowDialog()
         Catch ex As Exception
@@ -376,7 +376,7 @@ Partial Public Class frmOptions
         End Try
     End Sub
 
-    Private Sub cbRecordExcludeFileType_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub cbRecordExcludeFileType_CheckedChanged(sender As Object, e As EventArgs) Handles cbRecordExcludeFileType.CheckedChanged
         Try
             txtExcludeType.Enabled = cbRecordExcludeFileType.Checked
         Catch ex As Exception

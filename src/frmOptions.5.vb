@@ -42,7 +42,7 @@ Partial Public Class frmOptions
         End Try
     End Sub
 
-    Private Sub cbRecordMouseCursor_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cbRecordMouseCursor_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbRecordMouseCursor.CheckedChanged
         Try
             ' Keeps the extra cursor options clickable only while cursor recording is checked.
             llMoreCursorSettings.Enabled = cbRecordMouseCursor.Checked

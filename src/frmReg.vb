@@ -110,7 +110,7 @@ Public Class frmReg
         End Try
     End Sub
 
-    Private Sub llsupportEmail_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub llsupportEmail_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llsupportEmail.LinkClicked
         Try
             OpenWebsite("mailto:" & App.SupportEmail)
         Catch ex As Exception

@@ -165,7 +165,7 @@ Public Class frmVideoPreview
                     HtmlFilePath = HtmlFilePath.Replace("{init_video_object}", InitVideoObject)
                     ' Each load writes a new randomly named file in the temp folder, and the
                     ' browser navigates to that file.
-                    Dim HtmlFile As String = Config.dirTemp & "\" & System.IO.Path.GetRandomFileName & ".html"
+                    Dim HtmlFile As String = System.IO.Path.Combine(Config.dirTemp, System.IO.Path.GetRandomFileName & ".html")
                     System.IO.File.WriteAllText(HtmlFile, HtmlFilePath)
                     Me.wb.Navigate(HtmlFile)
             End Select
@@ -253,13 +253,14 @@ Public Class frmVideoPreview
         Try
             Dim VideoUrl As String = ""
             ' The site comes from the first entry and the id from the video now playing. Any other
-            ' site gives an empty url.
+            ' site gives an empty url; while the entry's own video plays, its page (Link) is taken.
             Select Case (Me.CurrentYouTubeEntry.Website)
                 Case SearchInfo.SearchFrom.RedTube
                     VideoUrl = "http://www.redtube.com/" & Me.CurrentPlayVideoID
                 Case SearchInfo.SearchFrom.YouTube
                     VideoUrl = "http://www.youtube.com/watch?v=" & Me.CurrentPlayVideoID
             End Select
+            If Me.CurrentPlayVideoID = Me.CurrentYouTubeEntry.VideoID AndAlso Me.CurrentYouTubeEntry.Link <> "" Then VideoUrl = Me.CurrentYouTubeEntry.Link
             With frmMain.tabDownload
                 .Add2Download(GarvoVia.FromType.Web, Me.CurrentPlayVideoTitle, VideoUrl, False)
             End With

@@ -253,6 +253,7 @@ Public Class frmiTunes
             ' This is reset before the worker thread starts, so an earlier stop does not end the
             ' new batch at once.
             stopped = False
+            isConverting = True
             Dim ct As New Threading.Thread(AddressOf DoConvert)
             ct.Start()
         Catch ex As Exception
@@ -310,8 +311,8 @@ Public Class frmiTunes
                         item.OutputFullName = item.InputFullName
                     Else
                         ' The output keeps the base name in Config.ConvertPath. For example,
-                        ' "D:\rec\show.flv" becomes "<ConvertPath>\show.mp4".
-                        Dim outputname As String = String.Format("{0}\{1}.mp4", Config.ConvertPath, IO.Path.GetFileNameWithoutExtension(item.InputFullName))
+                        ' "/rec/show.flv" becomes "<ConvertPath>/show.mp4".
+                        Dim outputname As String = IO.Path.Combine(Config.ConvertPath, IO.Path.GetFileNameWithoutExtension(item.InputFullName) & ".mp4")
                         item.OutputFullName = outputname
 
                         ' vc always holds the converter of the item in progress, so StopConverting
@@ -392,9 +393,14 @@ Public Class frmiTunes
     End Sub
 
     Private Sub frmiTunes_Load(ByVal sender As Object, ByVal e As EventArgs)
-        ChangeLanguageText()
-        iTunesIsAvailable = iTunes.TransferiTunes.iTunesApp IsNot Nothing
-        RefreshiTunesInfo()
+        Try
+            ChangeLanguageText()
+            If iTunes.TransferiTunes.iTunesApp Is Nothing Then iTunes.TransferiTunes.iTunesApp = New iTunesApp
+            iTunesIsAvailable = iTunes.TransferiTunes.iTunesApp IsNot Nothing
+            RefreshiTunesInfo()
+        Catch ex As Exception
+            Log(ex.ToString, True)
+        End Try
     End Sub
 
     Private Sub RefreshiTunesInfo()

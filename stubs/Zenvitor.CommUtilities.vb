@@ -1,12 +1,16 @@
 ' Stand-in for the maker's common library under its second namespace spelling: common texts,
-' the usage report, the update check, feedback and the share menu. Nothing goes over the network.
-' The report is appended to a file in the program's application-data folder. The update check has
-' no server, so it always finds the running version the latest. Feedback is sent by the user's own
-' e-mail program (mailto) and names the log files to attach. Share items open the share pages
-' through xdg-open.
+' the usage report, the update check, feedback and the share menu. The report is appended to a
+' file in the program's application-data folder. The update check asks the update address of the
+' product table (ZenvitorCommUtilities.CommProduct; the setting ZENVITOR_SITE points it at another
+' site) for the latest version and compares it with the version of the calling program; the
+' answer is XML with a <version> element and, optionally, a <url> element for the download page.
+' Feedback writes the message and copies the log files it is given into a new folder under
+' Feedback in the application-data folder. Share items open the share pages through xdg-open.
 Imports System.Diagnostics
 Imports System.Drawing
 Imports System.Windows.Forms
+Imports System.Linq
+Imports System.Xml.Linq
 
 Namespace Zenvitor.CommUtilities
     Public Enum enumFeedbackType
@@ -22,7 +26,11 @@ Namespace Zenvitor.CommUtilities
             {"Contact", "Your e-mail:"},
             {"Message", "Message:"},
             {"LogFiles", "Log files to attach:"},
-            {"SendByEmail", "Send by e-mail"},
+            {"Send", "Send"},
+            {"FeedbackSaved", "Your feedback was saved to:"},
+            {"NewVersion", "A new version is available:"},
+            {"Download", "Download"},
+            {"CheckFailed", "The update check failed:"},
             {"Close", "Close"},
             {"OK", "OK"},
             {"Email", "E-mail"}
@@ -153,30 +161,60 @@ Namespace Zenvitor.CommUtilities
         Public Shared Property DisplayLanguage As String = "English"
 
         ''' <summary>
-        ''' There is no update server: the running version is the latest. With DisplayPromptWindow
-        ''' a window says so.
+        ''' Asks the update address for the latest version. A newer one is always offered; the
+        ''' latest version and a failed check are told only with DisplayPromptWindow.
         ''' </summary>
         Public Shared Sub Check(ByVal owner As Form, ByVal appName As String, ByVal appType As String, ByVal displayName As String)
-            Config.Log(String.Format("update check for {0}: no update server, the running version is the latest", (appName & " " & appType).Trim))
-            If Not DisplayPromptWindow Then Return
-            Using frm As Form = Utils.NewWindow(displayName, Icon, New Size(320, 100)), lbl As New Label, btn As New Button
+            Dim address As String = ZenvitorCommUtilities.CommProduct.getUpdateUrl(appName, True)
+            Dim running As Version = owner.GetType().Assembly.GetName().Version
+            Dim text As String
+            Dim downloadUrl As String = ""
+            Try
+                Dim answer As XDocument
+                Using client As New Net.WebClient
+                    client.Encoding = System.Text.Encoding.UTF8
+                    answer = XDocument.Parse(client.DownloadString(address))
+                End Using
+                Dim latest As Version = Version.Parse(answer.Descendants("version").First().Value.Trim().TrimStart("V"c, "v"c))
+                Dim url As XElement = answer.Descendants("url").FirstOrDefault()
+                Config.Log(String.Format("update check for {0}: running {1}, latest {2}", (appName & " " & appType).Trim, running, latest))
+                If latest <= running Then
+                    If Not DisplayPromptWindow Then Return
+                    text = Lang.GetCommonLang("LatestVersion", DisplayLanguage)
+                Else
+                    text = Lang.GetCommonLang("NewVersion", DisplayLanguage) & " " & latest.ToString
+                    downloadUrl = If(url Is Nothing, ZenvitorCommUtilities.CommProduct.StreamingVideoRecorder.UrlHome(DisplayLanguage), url.Value.Trim())
+                End If
+            Catch ex As Exception
+                Config.Log(String.Format("update check at {0}: {1}", address, ex.ToString))
+                If Not DisplayPromptWindow Then Return
+                text = Lang.GetCommonLang("CheckFailed", DisplayLanguage) & " " & ex.Message
+            End Try
+            Using frm As Form = Utils.NewWindow(displayName, Icon, New Size(320, 100)), lbl As New Label, btn As New Button, btnDownload As New Button
                 lbl.SetBounds(12, 12, 296, 40)
-                lbl.Text = Lang.GetCommonLang("LatestVersion", DisplayLanguage)
+                lbl.Text = text
                 btn.SetBounds(228, 64, 80, 26)
                 btn.Text = Lang.GetCommonLang("OK", DisplayLanguage)
                 btn.DialogResult = DialogResult.OK
-                frm.AcceptButton = btn
+                btnDownload.SetBounds(140, 64, 80, 26)
+                btnDownload.Text = Lang.GetCommonLang("Download", DisplayLanguage)
+                btnDownload.Visible = downloadUrl <> ""
+                AddHandler btnDownload.Click, Sub(sender, e)
+                                                  Utils.OpenUrl(downloadUrl)
+                                                  frm.Close()
+                                              End Sub
+                frm.AcceptButton = If(btnDownload.Visible, btnDownload, btn)
                 frm.CancelButton = btn
-                frm.Controls.AddRange(New Control() {lbl, btn})
+                frm.Controls.AddRange(New Control() {lbl, btnDownload, btn})
                 frm.ShowDialog(owner)
             End Using
         End Sub
     End Class
 
     ''' <summary>
-    ''' A feedback window: the user writes a message, and it goes out through the user's own
-    ''' e-mail program with the paths of the log files to attach. Links open the support and
-    ''' forum pages.
+    ''' A feedback window: the user writes a message, and Send writes it with copies of the log
+    ''' files into a new folder under Feedback in the application-data folder. Links open the
+    ''' support and forum pages.
     ''' </summary>
     Public Class Feedback
         Private ReadOnly _appName As String
@@ -187,7 +225,7 @@ Namespace Zenvitor.CommUtilities
         Private ReadOnly _logFiles As New List(Of String)
 
         ''' <summary>
-        ''' With attachLogs False the log files are neither listed nor named in the e-mail.
+        ''' With attachLogs False the log files are neither listed nor copied.
         ''' </summary>
         Public Sub New(ByVal appName As String, ByVal version As String, ByVal lang As String, ByVal appType As String, ByVal attachLogs As Boolean)
             _appName = appName
@@ -228,7 +266,7 @@ Namespace Zenvitor.CommUtilities
             Dim lstLogs As New ListBox With {.Visible = _attachLogs}
             Dim llSupport As New LinkLabel With {.Text = Lang.GetCommonLang("OnlineSupport", _lang), .Enabled = UrlSupport <> ""}
             Dim llForum As New LinkLabel With {.Text = Lang.GetCommonLang("OnlineForum", _lang), .Enabled = UrlForum <> ""}
-            Dim btnSend As New Button With {.Text = Lang.GetCommonLang("SendByEmail", _lang)}
+            Dim btnSend As New Button With {.Text = Lang.GetCommonLang("Send", _lang)}
             Dim btnClose As New Button With {.Text = Lang.GetCommonLang("Close", _lang), .DialogResult = DialogResult.Cancel}
 
             lblContact.SetBounds(12, 12, 100, 20)
@@ -249,7 +287,9 @@ Namespace Zenvitor.CommUtilities
             AddHandler llSupport.LinkClicked, Sub(sender, e) Utils.OpenUrl(UrlSupport)
             AddHandler llForum.LinkClicked, Sub(sender, e) Utils.OpenUrl(UrlForum)
             AddHandler btnSend.Click, Sub(sender, e)
-                                          Utils.OpenUrl(MailTo(txtContact.Text, txtMessage.Text))
+                                          Dim folder As String = Save(txtContact.Text, txtMessage.Text)
+                                          If folder = "" Then Return
+                                          MessageBox.Show(frm, Lang.GetCommonLang("FeedbackSaved", _lang) & vbCrLf & folder, frm.Text)
                                           frm.Close()
                                       End Sub
             AddHandler btnClose.Click, Sub(sender, e) frm.Close()
@@ -269,14 +309,26 @@ Namespace Zenvitor.CommUtilities
             Return files
         End Function
 
-        Private Function MailTo(ByVal contact As String, ByVal message As String) As String
-            Dim subject As String = String.Format("{0} {1}", _appName, _version)
-            If _appType <> "" Then subject &= " " & _appType
-            subject &= " - " & FeedbackType.ToString
-            Dim body As String = message & vbCrLf & vbCrLf & Lang.GetCommonLang("Contact", _lang) & " " & contact
-            Dim files As List(Of String) = LogFilesToAttach()
-            If files.Count > 0 Then body &= vbCrLf & vbCrLf & Lang.GetCommonLang("LogFiles", _lang) & vbCrLf & String.Join(vbCrLf, files)
-            Return String.Format("mailto:?subject={0}&body={1}", Uri.EscapeDataString(subject), Uri.EscapeDataString(body))
+        ''' <summary>
+        ''' The folder written, or "" when writing failed (the error is shown and logged).
+        ''' </summary>
+        Private Function Save(ByVal contact As String, ByVal message As String) As String
+            Try
+                Dim folder As String = Path.Combine(Path.GetDirectoryName(Config.CommUtilitiesLogFile), "Feedback", Now.ToString("yyyyMMdd-HHmmss-fff"))
+                Directory.CreateDirectory(folder)
+                Dim subject As String = String.Format("{0} {1}", _appName, _version)
+                If _appType <> "" Then subject &= " " & _appType
+                subject &= " - " & FeedbackType.ToString
+                File.WriteAllText(Path.Combine(folder, "message.txt"), subject & vbCrLf & Lang.GetCommonLang("Contact", _lang) & " " & contact & vbCrLf & vbCrLf & message)
+                For Each f As String In LogFilesToAttach()
+                    File.Copy(f, Path.Combine(folder, Path.GetFileName(f)), True)
+                Next
+                Return folder
+            Catch ex As Exception
+                Config.Log(ex.ToString)
+                MessageBox.Show(ex.Message)
+                Return ""
+            End Try
         End Function
     End Class
 

@@ -1,9 +1,10 @@
 ' Stand-in for the maker's common library (product names and links, the trial day counter and
-' the licence server). Product names and links come from the small table below; the licence
-' server always refuses.
+' the licence server). Product names and links come from the small table below, on the site
+' http://www.vendor.example or the one the environment variable ZENVITOR_SITE names (the news
+' list comes from the local video site at GarvoVia.SiteAddress); the licence server always refuses.
 Namespace ZenvitorCommUtilities
     Public Class CommProduct
-        Public Const Site As String = "http://www.vendor.example"
+        Public Shared ReadOnly Site As String = If(Environment.GetEnvironmentVariable("ZENVITOR_SITE"), "http://www.vendor.example").TrimEnd("/"c)
 
         Public Class Product
             Private ReadOnly _name As String
@@ -44,7 +45,8 @@ Namespace ZenvitorCommUtilities
             Return String.Format("Copyright (c) {0} vendor.example. All rights reserved.", Now.Year)
         End Function
         Public Shared Function getNewsUrl(ByVal name As String) As String
-            Return String.Format("{0}/news/{1}.xml", Site, name.Replace(" ", "-").ToLower)
+            ' The news list comes from the video site (GarvoVia.SiteAddress), like the search.
+            Return String.Format("{0}news/{1}.xml", Global.GarvoVia.GarvoVia.SiteAddress, name.Replace(" ", "-").ToLower)
         End Function
         Public Shared Function getUpdateUrl(ByVal name As String, ByVal xml As Boolean) As String
             Return String.Format("{0}/update/{1}.{2}", Site, name.Replace(" ", "-").ToLower, If(xml, "xml", "html"))

@@ -2,7 +2,8 @@
 ' of which was named ApowersoftProgressBar). SmartProgressBar is a Control that paints a flat bar
 ' filled by Value / Maximum, optionally split into blocks, with the percentage written on it.
 ' Maximum and Value are Long (byte counts of downloads) and Value is kept within 0 .. Maximum, so
-' setting Value while Maximum is still 0 gives an empty bar instead of an error.
+' setting Value while Maximum is 0 gives an empty bar instead of an error. Maximum starts at 100,
+' as a progress bar's does, so a bar nobody sizes counts in percent.
 Imports System.Drawing
 Imports System.Windows.Forms
 
@@ -20,7 +21,7 @@ Namespace ZenvitorProgressBar
     Public Class SmartProgressBar
         Inherits Control
 
-        Private _maximum As Long = 0
+        Private _maximum As Long = 100
         Private _value As Long = 0
         Private _borderStyle As TProgressBarBorderStyle = TProgressBarBorderStyle.bsFlat3D
         Private _blockSpace As Integer = 0

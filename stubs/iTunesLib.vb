@@ -100,11 +100,6 @@ Namespace iTunesLib
         ''' </summary>
         Public Function AddFile(ByVal filePath As String) As IITOperationStatus
             If String.IsNullOrEmpty(filePath) Then Return Nothing
-            ' A Windows-style path ("C:\x\y.mp4" built with "\") names the file with "/" here.
-            If Path.DirectorySeparatorChar = "/"c AndAlso filePath.Contains("\") Then
-                Dim slashed As String = filePath.Replace("\"c, "/"c)
-                If File.Exists(slashed) Then filePath = slashed
-            End If
             If Not File.Exists(filePath) Then Return Nothing
 
             Dim info As New MediaInfoWrapper.MediaInfo(filePath)
@@ -172,17 +167,10 @@ Namespace iTunesLib
     End Class
 
     ''' <summary>
-    ''' What AddFile returns. The copy is finished when AddFile returns, so InProgress is always
-    ''' False.
+    ''' What AddFile returns once the file is in the library.
     ''' </summary>
     Public Class IITOperationStatus
         Friend Sub New()
         End Sub
-
-        Public ReadOnly Property InProgress As Boolean
-            Get
-                Return False
-            End Get
-        End Property
     End Class
 End Namespace

@@ -170,7 +170,7 @@ Public Class DownloadTests
             tab.SaveDownloadTask(True)
 
             Using restarted As New ctl_VideoDownload
-                ' Init hands the cached search to the tab through Invoke, which needs its window.
+                ' The tab gets its window first, as the main window's tab has one.
                 Assert.NotEqual(IntPtr.Zero, restarted.Handle)
                 restarted.Init()
                 Dim back As ctl_download_item = restarted.lvDownload.Items.Cast(Of ctl_download_item).Single(Function(x) x.URL = address & "kept.mp4")

@@ -10,7 +10,7 @@ Namespace Converter
     ''' files of a run into one (merge). StartConvert runs the converter program Func.FFMpegName
     ''' (beside the exe) and returns when it has ended; progress and the outcome are written to the
     ''' item, the converter's messages to the item's log.
-    ''' Unregistered copies convert 30 % of each file, as the trial window says.
+    ''' Unregistered copies give at most 30 % of each file's length, as the trial window says.
     ''' </summary>
     Public Class Convert
 
@@ -91,14 +91,14 @@ Namespace Converter
                 _item.OutputFullName = GetOutputFullName(_item.InputFullName, _profile.Extension, "")
 
                 ' The part converted: the trim range when set, else the whole file; unregistered
-                ' copies convert its first 30 %.
+                ' copies give at most 30 % of the file's length.
                 Dim start As Double = 0
                 Dim length As Double = _item.DurationSeconds
                 If _item.Trim IsNot Nothing AndAlso _item.Trim.Enabled AndAlso _item.Trim.EndTime > _item.Trim.StartTime Then
                     start = _item.Trim.StartTime
                     length = _item.Trim.EndTime - _item.Trim.StartTime
                 End If
-                If Not Reg.Registered Then length = length * TrialShare
+                If Not Reg.Registered Then length = Math.Min(length, _item.DurationSeconds * TrialShare)
                 _duration = length
 
                 Dim ok As Boolean = RunConverter(BuildItemArguments(start, length), _item.Log)
@@ -226,7 +226,6 @@ Namespace Converter
 #Region "Merge"
 
         Private Sub DoMerge()
-            Dim listFile As String = Path.Combine(Config.dirTemp, Guid.NewGuid.ToString("N") & ".txt")
             Try
                 Dim files As List(Of String) = _mergeInfo.FullName.FindAll(Function(x) x <> "" AndAlso File.Exists(x))
                 If files.Count < 2 Then Exit Sub
@@ -235,15 +234,9 @@ Namespace Converter
                     _duration += d
                 Next
 
-                Dim list As New StringBuilder
-                For Each f As String In files
-                    list.AppendLine("file '" & UnixPath(f).Replace("'", "'\''") & "'")
-                Next
-                File.WriteAllText(listFile, list.ToString)
-
                 Dim ext As String = If(_profile IsNot Nothing AndAlso _profile.Extension <> "", _profile.Extension, Path.GetExtension(files(0)).TrimStart("."c))
                 Dim output As String = GetOutputFullName(files(0), ext, "_merged")
-                Dim args As String = String.Format("-hide_banner -nostdin -y -f concat -safe 0 -i {0} -c copy -progress pipe:1 -nostats {1}", Mplayer.Quote(listFile), Mplayer.Quote(output))
+                Dim args As String = BuildMergeArguments(files, output)
 
                 Dim log As StringBuilder = If(_item IsNot Nothing, _item.Log, New StringBuilder)
                 Dim ok As Boolean = RunConverter(args, log)
@@ -253,20 +246,74 @@ Namespace Converter
                 End If
             Catch ex As Exception
                 Tools.log(ex.ToString, True)
-            Finally
-                Try
-                    If File.Exists(listFile) Then File.Delete(listFile)
-                Catch ex As Exception
-                End Try
             End Try
         End Sub
+
+        ''' <summary>
+        ''' The parts are joined by the concat filter and encoded once more with the preset, so
+        ''' parts of different frame sizes or formats give one file: each picture is fitted into
+        ''' the first part's frame, a part without sound gets silence.
+        ''' </summary>
+        Private Function BuildMergeArguments(ByVal files As List(Of String), ByVal output As String) As String
+            Dim args As New StringBuilder("-hide_banner -nostdin -y")
+            Dim width As Integer = 0, height As Integer = 0
+            Dim hasVideo As New List(Of Boolean), hasAudio As New List(Of Boolean)
+            For Each f As String In files
+                Dim mi As New MediaInfoWrapper.MediaInfo(f)
+                hasVideo.Add(mi.VideoCount > 0)
+                hasAudio.Add(mi.AudioCount > 0)
+                If width = 0 AndAlso mi.VideoCount > 0 Then
+                    width = CInt(Val(mi.Video(0).Width))
+                    height = CInt(Val(mi.Video(0).Height))
+                End If
+                args.Append(" -i " & Mplayer.Quote(f))
+            Next
+            Dim video As Boolean = hasVideo.Contains(True) AndAlso width > 0 AndAlso height > 0
+            Dim audio As Boolean = hasAudio.Contains(True)
+            Dim graph As New StringBuilder, inputs As New StringBuilder
+            For i As Integer = 0 To files.Count - 1
+                Dim d As String = _mergeInfo.Duration(_mergeInfo.FullName.IndexOf(files(i))).ToString("0.###", CultureInfo.InvariantCulture)
+                If video Then
+                    If hasVideo(i) Then
+                        graph.AppendFormat("[{0}:v:0]scale={1}:{2}:force_original_aspect_ratio=decrease,pad={1}:{2}:(ow-iw)/2:(oh-ih)/2,setsar=1,format=yuv420p[v{0}];", i, width, height)
+                    Else
+                        graph.AppendFormat("color=black:s={1}x{2}:d={3},setsar=1,format=yuv420p[v{0}];", i, width, height, d)
+                    End If
+                    inputs.AppendFormat("[v{0}]", i)
+                End If
+                If audio Then
+                    If hasAudio(i) Then
+                        graph.AppendFormat("[{0}:a:0]aresample=44100,aformat=sample_fmts=fltp:channel_layouts=stereo[a{0}];", i)
+                    Else
+                        graph.AppendFormat("anullsrc=r=44100:cl=stereo,atrim=duration={1}[a{0}];", i, d)
+                    End If
+                    inputs.AppendFormat("[a{0}]", i)
+                End If
+            Next
+            graph.AppendFormat("{0}concat=n={1}:v={2}:a={3}", inputs, files.Count, If(video, 1, 0), If(audio, 1, 0))
+            If video Then graph.Append("[v]")
+            If audio Then graph.Append("[a]")
+            args.Append(" -filter_complex " & QuoteArgument(graph.ToString))
+            If video Then
+                args.Append(" -map [v]")
+                If _preset IsNot Nothing AndAlso _preset.VideoCodec <> "" Then args.Append(" -c:v " & _preset.VideoCodec)
+                If _preset IsNot Nothing AndAlso _preset.VideoBitrate <> "" Then args.Append(" -b:v " & _preset.VideoBitrate)
+            End If
+            If audio Then
+                args.Append(" -map [a]")
+                If _preset IsNot Nothing AndAlso _preset.AudioCodec <> "" Then args.Append(" -c:a " & _preset.AudioCodec)
+                If _preset IsNot Nothing AndAlso _preset.AudioBitrate <> "" Then args.Append(" -b:a " & _preset.AudioBitrate)
+            End If
+            args.Append(" -progress pipe:1 -nostats " & Mplayer.Quote(output))
+            Return args.ToString
+        End Function
 
         Private Sub SetTotal(ByVal percent As Integer)
             Try
                 If _totalBar Is Nothing Then Exit Sub
                 Dim action As MethodInvoker = Sub() _totalBar.BarFillProcent = percent
                 If _totalBar.IsHandleCreated AndAlso _totalBar.InvokeRequired Then
-                    _totalBar.BeginInvoke(action)
+                    _totalBar.Invoke(action)
                 Else
                     action()
                 End If

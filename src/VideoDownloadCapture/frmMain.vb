@@ -248,7 +248,7 @@ Public Class frmMain
 
     Private Sub LanguageItemClick(ByVal sender As ToolStripMenuItem, ByVal e As EventArgs)
         Try
-            If Config.Language <> sender.Text Then
+            If Config.Language <> sender.Tag Then
                 Lang.ChangeLanguage(sender.Tag.Trim())
                 For Each item As ToolStripMenuItem In LanguageToolStripMenuItem.DropDownItems
                     If item Is sender Then

@@ -1150,7 +1150,7 @@ Partial Public Class selectRecordRegion
     ''' </summary>
     Private Sub m_MHook_MHookEvent(ByVal sender As System.Object, ByVal e As MHookEventArgs)
         Try
-            If e.MButton = ButtonStatus.None OrElse e.MButton = ButtonStatus.RightDown Then
+            If e.MButton = ButtonStatus.LeftDown OrElse e.MButton = ButtonStatus.RightDown Then
                 Me.Enabled = True
             ElseIf e.MButton = ButtonStatus.RightUp Then
                 If _selectedImage = True Then
@@ -1200,7 +1200,7 @@ Partial Public Class selectRecordRegion
             mousePos.Y = MousePosition.Y
             '获得Point下第一层孩子,父窗体
             Dim hTempWnd As IntPtr = Win32.ChildWindowFromPointEx(Win32.GetDesktopWindow, mousePos, Win32.ChildWindowFromPointExFlags.CWP_SKIPINVISIBLE Or _
-                Win32.ChildWindowFromPointExFlags.CWP_SKIPTRANSPARENT)
+                Win32.ChildWindowFromPointExFlags.CWP_SKIPTRANSPARENT Or Win32.ChildWindowFromPointExFlags.CWP_SKIPDISABLED)
 
             ' Zero when no visible window lies under the cursor; the previous highlight then
             ' stays.

@@ -46,7 +46,7 @@ Namespace Zenvitor
         Public Property FontName As String = ""
         Public Property FontPath As String = ""
         Public Property Size As Double = 0
-        Public Property Delay As Integer = 0
+        Public Property Delay As Double = 0
         Public Property Pos As Integer = 100
     End Class
 

@@ -77,7 +77,8 @@ Namespace Zenvitor
 
                 Dim args As New StringBuilder
                 args.Append("-slave -quiet -noconsolecontrols -nolirc -nomouseinput -input nodefault-bindings -noconfig all")
-                args.Append(" -ao pulse,alsa,null,")
+                ' -zoom lets video outputs without scaling of their own (x11) fill the window.
+                args.Append(" -zoom -ao pulse,alsa,null,")
                 args.AppendFormat(" -softvol -volume {0}", Math.Max(0, Math.Min(100, volume)))
 
                 Dim filters As New List(Of String)
@@ -103,11 +104,14 @@ Namespace Zenvitor
                     If Not audio.Enabled Then
                         args.Append(" -nosound")
                     ElseIf audio.AudioID > 0 Then
-                        args.Append(" -aid " & audio.AudioID)
+                        Dim ids As List(Of Integer) = AudioStreamIDs(_fileName)
+                        args.Append(" -aid " & If(audio.AudioID < ids.Count, ids(audio.AudioID), audio.AudioID))
                     End If
                 End If
 
-                If subtitle IsNot Nothing AndAlso subtitle.Enabled Then
+                If subtitle Is Nothing OrElse Not subtitle.Enabled Then
+                    args.Append(" -nosub -noautosub")
+                Else
                     If subtitle.UseSubtitleID Then
                         args.Append(" -sid " & subtitle.SubtitleID)
                     ElseIf subtitle.SubtitleFile <> "" Then
@@ -116,7 +120,7 @@ Namespace Zenvitor
                     End If
                     If subtitle.FontPath <> "" AndAlso File.Exists(subtitle.FontPath) Then args.Append(" -font " & Quote(subtitle.FontPath))
                     If subtitle.Size > 0 Then args.Append(" -subfont-text-scale " & subtitle.Size.ToString(CultureInfo.InvariantCulture))
-                    If subtitle.Delay <> 0 Then args.Append(" -subdelay " & subtitle.Delay)
+                    If subtitle.Delay <> 0 Then args.Append(" -subdelay " & subtitle.Delay.ToString(CultureInfo.InvariantCulture))
                     args.Append(" -subpos " & Math.Max(0, Math.Min(100, subtitle.Pos)))
                 End If
                 _arguments = args.ToString
@@ -225,12 +229,12 @@ Namespace Zenvitor
             SendCommand(String.Format(CultureInfo.InvariantCulture, "pausing_keep audio_delay {0} 1", seconds))
         End Sub
 
-        Public Sub SubtitleSize(ByVal value As Integer)
-            SendCommand(String.Format("pausing_keep sub_scale {0} 1", value))
+        Public Sub SubtitleSize(ByVal value As Double)
+            SendCommand(String.Format(CultureInfo.InvariantCulture, "pausing_keep sub_scale {0} 1", value))
         End Sub
 
-        Public Sub SubtitleDelay(ByVal value As Integer)
-            SendCommand(String.Format("pausing_keep sub_delay {0} 1", value))
+        Public Sub SubtitleDelay(ByVal value As Double)
+            SendCommand(String.Format(CultureInfo.InvariantCulture, "pausing_keep sub_delay {0} 1", value))
         End Sub
 
         Public Sub SubtitlePosition(ByVal value As Integer)
@@ -274,6 +278,34 @@ Namespace Zenvitor
                 Tools.log(ex.ToString, True)
             End Try
         End Sub
+
+        ''' <summary>
+        ''' The player's own ids of the file's audio streams, in stream order. The player numbers
+        ''' them by container (stream index in AVI, PID in MPEG-TS), not from 0 as the item does.
+        ''' </summary>
+        Private Shared Function AudioStreamIDs(ByVal fileName As String) As List(Of Integer)
+            Dim ids As New List(Of Integer)
+            Try
+                Dim psi As New ProcessStartInfo(Path.Combine(Application.StartupPath, Func.MplayerName), "-identify -frames 0 -vo null -ao null -noconfig all " & Quote(fileName))
+                psi.UseShellExecute = False
+                psi.CreateNoWindow = True
+                psi.RedirectStandardOutput = True
+                psi.RedirectStandardError = True
+                Using p As Process = Process.Start(psi)
+                    p.BeginErrorReadLine()
+                    Dim line As String = p.StandardOutput.ReadLine
+                    While line IsNot Nothing
+                        If line.StartsWith("ID_AUDIO_ID=") Then ids.Add(CInt(Val(line.Substring(12))))
+                        line = p.StandardOutput.ReadLine
+                    End While
+                    p.WaitForExit()
+                End Using
+                ids.Sort()
+            Catch ex As Exception
+                Tools.log(ex.ToString, True)
+            End Try
+            Return ids
+        End Function
 
         ''' <summary>
         ''' The player's name for a Windows code page number: UTF-8 for 65001, otherwise cp and

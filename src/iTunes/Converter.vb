@@ -25,13 +25,12 @@ Namespace iTunes
             Try
                 If _item Is Nothing OrElse _stopped Then Exit Sub
                 Dim output As String = _item.OutputFullName
-                If Path.DirectorySeparatorChar = "/"c Then output = output.Replace("\"c, "/"c)
                 Dim folder As String = Path.GetDirectoryName(output)
                 If folder <> "" AndAlso Not Directory.Exists(folder) Then Directory.CreateDirectory(folder)
 
                 _duration = If(_item.DurationTrim > 0, _item.DurationTrim, _item.DurationTotal)
                 Dim args As String = "-hide_banner -nostdin -y -i " & Mplayer.Quote(_item.InputFullName)
-                If _item.DurationTrim > 0 Then args &= " -t " & _item.DurationTrim
+                If _item.DurationTrim > 0 AndAlso _item.DurationTrim < _item.DurationTotal Then args &= " -t " & _item.DurationTrim
                 args &= " -map 0:v:0? -map 0:a:0? -c:v libx264 -pix_fmt yuv420p -vf scale=trunc(iw/2)*2:trunc(ih/2)*2" &
                         " -c:a aac -b:a 128k -movflags +faststart -sn -progress pipe:1 -nostats " & Mplayer.Quote(output)
 

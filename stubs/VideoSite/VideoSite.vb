@@ -5,17 +5,22 @@
 ' a "Range: bytes=<from>-[<to>]" request is answered 206 with that part (416 past the end).
 ' GET /search?q=<keywords> and GET /channel?url=<anything> answer in the line format that
 ' stubs/GarvoVia.vb reads (UTF-8 text, one video a line: title<TAB>url<TAB>seconds<TAB>image-url):
-' search lists the files whose names hold every keyword, channel lists every file.
+' search lists the files whose names hold every keyword, channel lists every file; seconds is the
+' length ffprobe reads from the file (empty when it reads none).
+' GET /news/<anything> answers the news list ctl_get_latest_news reads: <news><item title url/>,
+' one item a file, newest first.
 Imports System.Net
 Imports System.Text
 Imports System.Text.RegularExpressions
 Imports System.Threading
+Imports System.Xml.Linq
 
 Namespace VideoSite
 
     Public Class Site
         Private ReadOnly _listener As New HttpListener
         Private ReadOnly _folder As String
+        Private ReadOnly _seconds As New Dictionary(Of String, Integer)
 
         ''' <summary>
         ''' Starts serving folder on http://127.0.0.1:port/ (on thread-pool threads).
@@ -56,10 +61,18 @@ Namespace VideoSite
                     For Each f As String In Directory.GetFiles(_folder).OrderBy(Function(x) x)
                         Dim name As String = IO.Path.GetFileName(f)
                         If words.All(Function(w) name.ToLower.Contains(w)) Then
-                            lines.AppendFormat("{0}{1}{2}{1}{1}{3}", IO.Path.GetFileNameWithoutExtension(name), vbTab, Uri.EscapeDataString(name), vbLf)
+                            Dim seconds As Integer = SecondsOf(f)
+                            lines.AppendFormat("{0}{1}{2}{1}{3}{1}{4}", IO.Path.GetFileNameWithoutExtension(name), vbTab, Uri.EscapeDataString(name), If(seconds > 0, seconds.ToString, ""), vbLf)
                         End If
                     Next
                     Send(response, 200, "text/plain; charset=utf-8", Encoding.UTF8.GetBytes(lines.ToString))
+                    Return
+                End If
+
+                If path.StartsWith("news/") Then
+                    Dim news As New XElement("news", From f In New DirectoryInfo(_folder).GetFiles().OrderByDescending(Function(x) x.LastWriteTimeUtc)
+                                                     Select New XElement("item", New XAttribute("title", IO.Path.GetFileNameWithoutExtension(f.Name)), New XAttribute("url", New Uri(context.Request.Url, "/" & Uri.EscapeDataString(f.Name)).AbsoluteUri)))
+                    Send(response, 200, "text/xml; charset=utf-8", Encoding.UTF8.GetBytes(news.ToString))
                     Return
                 End If
 
@@ -108,6 +121,35 @@ Namespace VideoSite
                 End Try
             End Try
         End Sub
+
+        ''' <summary>
+        ''' The length of a media file in whole seconds as ffprobe reads it, 0 when it reads none.
+        ''' Kept per file and modification time.
+        ''' </summary>
+        Private Function SecondsOf(ByVal file As String) As Integer
+            Dim key As String = file & "|" & IO.File.GetLastWriteTimeUtc(file).Ticks
+            SyncLock _seconds
+                If _seconds.ContainsKey(key) Then Return _seconds(key)
+            End SyncLock
+            Dim seconds As Integer = 0
+            Try
+                Dim psi As New Diagnostics.ProcessStartInfo("ffprobe", String.Format("-v error -show_entries format=duration -of csv=p=0 ""{0}""", file))
+                psi.UseShellExecute = False
+                psi.RedirectStandardOutput = True
+                psi.CreateNoWindow = True
+                Using p As Diagnostics.Process = Diagnostics.Process.Start(psi)
+                    Dim text As String = p.StandardOutput.ReadToEnd()
+                    p.WaitForExit()
+                    Dim d As Double
+                    If Double.TryParse(text.Trim, Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, d) Then seconds = CInt(Math.Round(d))
+                End Using
+            Catch ex As Exception
+            End Try
+            SyncLock _seconds
+                _seconds(key) = seconds
+            End SyncLock
+            Return seconds
+        End Function
 
         Private Shared Sub Send(ByVal response As HttpListenerResponse, ByVal status As Integer, ByVal type As String, ByVal body As Byte())
             response.StatusCode = status
