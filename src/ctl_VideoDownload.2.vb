@@ -156,9 +156,9 @@ Partial Public Class ctl_VideoDownload
             With Me.editbox
                 ' File names typed in place are capped at 100 characters.
                 .MaxLength = 100
-                ' Parenting to the list view lets the edit box draw over the rows in the list's
-                ' coordinates.
-                .Parent = Me.lvDownload
+                ' Parented beside the list view (Mono draws a list view's own parts over its
+                ' children); Start_Rename places it over the row.
+                .Parent = Me.lvDownload.Parent
                 .Hide()
 
                 AddHandler .LostFocus, AddressOf editbox_LostFocus

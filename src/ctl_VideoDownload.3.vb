@@ -445,9 +445,10 @@ nextItem:
 
                 Dim sRect As Rectangle = si.Bounds
                 With editbox
-                    .Bounds = sRect
+                    .Bounds = New Rectangle(sRect.Location + CType(lvDownload.Location, Size), sRect.Size)
                     .Text = si.Text
                     .Show()
+                    .BringToFront()
                     .Focus()
                 End With
             End If

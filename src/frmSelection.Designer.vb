@@ -74,12 +74,11 @@ Partial Class frmSelection
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.Name = "frmSelection"
-        Me.ShowIcon = False
         Me.ShowInTaskbar = False
         Me.SizeGripStyle = System.Windows.Forms.SizeGripStyle.Hide
         Me.Text = "frmSelectionForm"
         Me.TopMost = True
-        Me.TransparencyKey = System.Drawing.SystemColors.Control
+        Me.BackColor = System.Drawing.Color.Red
         Me.ResumeLayout(False)
         Me.PerformLayout()
 

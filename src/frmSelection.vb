@@ -23,14 +23,15 @@ Public Class frmSelection
             _isPause = value
 
             lblPause.Visible = _isPause
+            ' The top strip grows over the area's top edge to show the label while nothing is recorded.
+            Me.Height = If(_isPause, lblPause.Bottom, line_width)
 
             lblPause.Text = Lang.btnPause
         End Set
     End Property
 
     ''' <summary>
-    ''' Keep equal to RectangleShape1.BorderWidth so the dashed border stays clear of the captured
-    ''' pixels.
+    ''' Thickness of the four strips that frame the captured area from outside.
     ''' </summary>
     Private line_width As Int16 = 3
 
@@ -65,15 +66,29 @@ Public Class frmSelection
         RectW = _SelectionRect.Width
         RectH = _SelectionRect.Height
 
-        ' The form grows by line_width on every side so the frame sits outside the captured area.
-        ' A 640x480 rect at (100,50) gives a 646x486 form at (97,47).
+        ' The form is the top strip and owns the bottom, left and right strips, all outside the captured
+        ' area, which stays uncovered (TransparencyKey is not honoured everywhere).
+        ' A 640x480 rect at (100,50) gives a 646x3 form at (97,47).
         Me.Location = New Point(RectX - line_width, RectY - line_width)
 
-        Me.Size = New Size(RectW + line_width * 2, RectH + line_width * 2)
+        Me.Size = New Size(RectW + line_width * 2, line_width)
 
-        With RectangleShape1
-            .Location = New Point(1, 1)
-            .Size = New Size(Me.Width - line_width, Me.Height - line_width)
-        End With
+        For Each strip As Rectangle In {New Rectangle(RectX - line_width, RectY + RectH, RectW + line_width * 2, line_width), New Rectangle(RectX - line_width, RectY, line_width, RectH), New Rectangle(RectX + RectW, RectY, line_width, RectH)}
+            Dim frm As New Form With {.FormBorderStyle = FormBorderStyle.None, .StartPosition = FormStartPosition.Manual, .Bounds = strip, .BackColor = Me.BackColor, .ShowInTaskbar = False, .TopMost = True, .Enabled = False}
+            Me.AddOwnedForm(frm)
+            frm.Show()
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Closes the frame and its strips; Mono ignores Close on a disabled form.
+    ''' </summary>
+    Public Shadows Sub Close()
+        For Each frm As Form In Me.OwnedForms
+            frm.Enabled = True
+            frm.Close()
+        Next
+        Me.Enabled = True
+        MyBase.Close()
     End Sub
 End Class

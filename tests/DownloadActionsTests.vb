@@ -164,7 +164,7 @@ Public Class DownloadActionsTests
     <Fact>
     Public Sub RenameInPlaceMovesTheFileAndAPausedDownloadResumesUnderItsNewName()
         Dim done As ctl_download_item = Downloaded("before.mp4", 20000)
-        Dim editbox As TextBox = tab.lvDownload.Controls.OfType(Of TextBox).Single
+        Dim editbox As TextBox = tab.lvDownload.Parent.Controls.OfType(Of TextBox).Single
         SelectOnly(done)
         Key(tab.lvDownload, Keys.F2)
         Assert.True(editbox.Visible)
