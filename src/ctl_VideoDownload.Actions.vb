@@ -95,11 +95,17 @@ Partial Public Class ctl_VideoDownload
     ''' Takes the selected rows out of the list; their files stay on disk.
     ''' </summary>
     Private Sub menuRemove_Click(ByVal sender As Object, ByVal e As EventArgs) Handles menuRemove.Click
+        RemoveRows(SelectedDownloadItems(), Lang.commRemoveConfirm)
+    End Sub
+
+    ''' <summary>
+    ''' Takes the rows out of the list, after the confirm setting's question; their files stay.
+    ''' </summary>
+    Private Sub RemoveRows(ByVal items As List(Of ctl_download_item), ByVal query As String)
         Try
-            Dim items As List(Of ctl_download_item) = SelectedDownloadItems()
             If items.Count = 0 Then Exit Sub
             If Config.DownloadDeleteConfirm Then
-                If Tools.MsgBox.Show(Lang.commRemoveConfirm, MsgboxType.Query, True) <> DialogResult.Yes Then Exit Sub
+                If Tools.MsgBox.Show(query, MsgboxType.Query, True) <> DialogResult.Yes Then Exit Sub
                 Config.DownloadDeleteConfirm = Not Tools.MsgBox.isChecked
             End If
             For Each item As ctl_download_item In items
@@ -145,20 +151,7 @@ Partial Public Class ctl_VideoDownload
     ''' Takes every finished row out of the list; the files stay on disk.
     ''' </summary>
     Private Sub menuClear_Click(ByVal sender As Object, ByVal e As EventArgs) Handles menuClear.Click
-        Try
-            Dim items As List(Of ctl_download_item) = lvDownload.Items.Cast(Of ctl_download_item).Where(Function(x) x.Status = DownloadStatus.Complete).ToList
-            If items.Count = 0 Then Exit Sub
-            If Config.DownloadDeleteConfirm Then
-                If Tools.MsgBox.Show(Lang.commClearCompleteQuery, MsgboxType.Query, True) <> DialogResult.Yes Then Exit Sub
-                Config.DownloadDeleteConfirm = Not Tools.MsgBox.isChecked
-            End If
-            For Each item As ctl_download_item In items
-                RemoveDownloadItem(item)
-            Next
-            SaveDownloadTask(True)
-        Catch ex As Exception
-            Tools.log(ex.ToString, True)
-        End Try
+        RemoveRows(lvDownload.Items.Cast(Of ctl_download_item).Where(Function(x) x.Status = DownloadStatus.Complete).ToList, Lang.commClearCompleteQuery)
     End Sub
 
     Private Sub menuPlay_Click(ByVal sender As Object, ByVal e As EventArgs) Handles menuPlay.Click, btnPlay.MyClick
