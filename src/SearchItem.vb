@@ -150,7 +150,7 @@ Public Class SearchItem
     ''' <summary>
     ''' Click to show the detail
     ''' </summary>
-    Private Sub PictureBox_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picImage.Click
+    Friend Sub PictureBox_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picImage.Click
         Dim fVideoPreview As New frmVideoPreview
         With fVideoPreview
             ' With no entry the preview is created but never shown.

@@ -93,6 +93,7 @@ Partial Public Class ctl_VideoDownload
                             For Each entry As SearchInfo.VideoEntry In si.Entrys
                                 Dim tile As New SearchItem(entry)
                                 AddHandler tile.AddToDownload, Sub(t As String, link As String) Add2Download(FromType.Web, t, link, False)
+                                tile.ContextMenuStrip = cmsSearch
                                 .Controls.Add(tile)
                             Next
                         End If
@@ -127,6 +128,20 @@ Partial Public Class ctl_VideoDownload
             Dim u As Uri = Nothing
             If url = "" OrElse (Not isStream AndAlso Not Uri.TryCreate(url, UriKind.Absolute, u)) Then
                 Tools.MsgBox.Show(Lang.downloadURLNotSupport, MsgboxType.Information, False)
+                Exit Sub
+            End If
+
+            ' A channel or playlist page opens its list (frmVideoChannel); the videos ticked there
+            ' are added one by one.
+            If u IsNot Nothing AndAlso Tools.regGet(u.AbsolutePath, "/(user|channel|playlist)(/|$)") <> "" Then
+                Using f As New frmVideoChannel(url)
+                    f.Owner = FindForm()
+                    If f.ShowDialog() = DialogResult.OK AndAlso f.videoEntrys IsNot Nothing Then
+                        For Each entry As KeyValuePair(Of String, String) In f.videoEntrys
+                            Add2Download(addFrom, entry.Value, entry.Key, isRecorded)
+                        Next
+                    End If
+                End Using
                 Exit Sub
             End If
 

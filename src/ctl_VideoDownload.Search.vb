@@ -106,6 +106,35 @@ Partial Public Class ctl_VideoDownload
         RunSearch(Function() VideoSearch.Search(keywords, duration))
     End Sub
 
+    ''' <summary>
+    ''' The search tile the menu opened on (the tile or one of its parts).
+    ''' </summary>
+    Private Function MenuSearchItem() As SearchItem
+        Dim c As Control = cmsSearch.SourceControl
+        While c IsNot Nothing AndAlso Not TypeOf c Is SearchItem
+            c = c.Parent
+        End While
+        Return CType(c, SearchItem)
+    End Function
+
+    Private Sub AddToDownloadToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles AddToDownloadToolStripMenuItem.Click
+        Try
+            Dim tile As SearchItem = MenuSearchItem()
+            If tile IsNot Nothing Then Add2Download(FromType.Web, tile.Title, tile.URL, False)
+        Catch ex As Exception
+            Tools.log(ex.ToString, True)
+        End Try
+    End Sub
+
+    Private Sub PreviewToolStripMenuItem1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PreviewToolStripMenuItem1.Click
+        Try
+            Dim tile As SearchItem = MenuSearchItem()
+            If tile IsNot Nothing Then tile.PictureBox_Click(tile, e)
+        Catch ex As Exception
+            Tools.log(ex.ToString, True)
+        End Try
+    End Sub
+
     Private Sub StopSearch()
         Interlocked.Increment(searchNumber)
         ChangeToExitSearchStatus()

@@ -167,6 +167,26 @@ Public Class SearchTests
     End Sub
 
     <Fact>
+    Public Sub ChannelAddressOpensItsListAndTheTickedVideosAreAdded()
+        Dim timer As New Windows.Forms.Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   Dim f As frmVideoChannel = Windows.Forms.Application.OpenForms.OfType(Of frmVideoChannel).FirstOrDefault
+                                   If f Is Nothing OrElse f.lv.Items.Count < 3 Then Exit Sub
+                                   timer.Stop()
+                                   f.lv.Items(0).Checked = True
+                                   f.lv.Items(2).Checked = True
+                                   Click(f.btnDownload)
+                               End Sub
+        timer.Start()
+        tab.Add2Download(GarvoVia.FromType.QUERY, "", address & "user/somebody", False)
+        timer.Dispose()
+        Dim urls As String() = tab.lvDownload.Items.Cast(Of ctl_download_item).Select(Function(x) x.URL).ToArray
+        Assert.Contains(address & "cat%20dance.mp4", urls)
+        Assert.Contains(address & "dog%20run.mp4", urls)
+        Assert.DoesNotContain(address & "user/somebody", urls)
+    End Sub
+
+    <Fact>
     Public Sub PreviewOfATileOpensAndItsDownloadAddsTheTilesVideo()
         tab.txtKeywords.Text = "sleep"
         Click(tab.btnSearch)
