@@ -42,7 +42,8 @@ Public Class RecordTests
     End Function
 
     ''' <summary>
-    ''' Full screen, then a 320x240 custom area chosen in the region picker, started, paused,
+    ''' Full screen, then a 320x240 custom area chosen in the region picker (which covers the
+    ''' screen, so its picture lies over what it shows), started, paused,
     ''' resumed and stopped from the tray menu, whose texts follow RecStatus.
     ''' </summary>
     <Fact>
@@ -62,12 +63,14 @@ Public Class RecordTests
         Assert.Equal((screen.Width And Not 1) & "," & (screen.Height And Not 1), Probe(full, "stream=width,height"))
 
         tab.cmbRegion.SelectedIndex = 1
+        Dim pickerBounds As Rectangle
         Dim pick As New Windows.Forms.Timer With {.Interval = 300}
         AddHandler pick.Tick, Sub()
                                   For Each f As Windows.Forms.Form In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).ToList
                                       Dim sel As selectRecordRegion = TryCast(f, selectRecordRegion)
                                       If sel Is Nothing OrElse Not sel.Visible Then Continue For
                                       pick.Stop()
+                                      pickerBounds = sel.Bounds
                                       sel.MoveSelectedRegionTo(New Size(320, 240), New Point(40, 30))
                                       sel.Enabled = True
                                       sel.btnOK.PerformClick()
@@ -76,6 +79,7 @@ Public Class RecordTests
         pick.Start()
         main.menuTrayStartRecording.PerformClick()
         pick.Dispose()
+        Assert.Equal(screen, pickerBounds)
         Assert.Equal(RecordingStatus.Recording, tab.RecStatus)
         Assert.NotNull(main.frmSelect)
         Pump(1500)

@@ -10,7 +10,7 @@ Namespace Global.VideoDownloadCapture
         Public Event Add2Convert As Add2ConvertEventHandler
         Public Event ActiveMainWindow()
 
-        Public ASR As AudioSoundRecorder.AudioSoundRecorder
+        Public WithEvents ASR As AudioSoundRecorder.AudioSoundRecorder
         Private _recStatus As RecordingStatus = RecordingStatus.Stopped
 
         Public Property isRestartedBySilience As Boolean = False
@@ -72,7 +72,7 @@ Namespace Global.VideoDownloadCapture
         End Sub
 
         Private WithEvents TimerRecord As New Timer With {.Interval = 500}
-        Private _asr2 As AudioSoundRecorder.AudioSoundRecorder
+        Private WithEvents _asr2 As AudioSoundRecorder.AudioSoundRecorder
         Private _recordFile As String = ""
         Private _recordRect As Rectangle
         Private _isVideo As Boolean
@@ -82,6 +82,13 @@ Namespace Global.VideoDownloadCapture
         ''' The sound an unregistered user may record (trialLimitation3).
         ''' </summary>
         Private Const TrialSoundSeconds As Integer = 180
+        ''' <summary>
+        ''' A peak at or below this is silence: -50 dB, the threshold of silenceremove in JoinSoundParts.
+        ''' </summary>
+        Private Const SilencePeak As Integer = 103
+        Private _lastSound As TimeSpan
+        Private _heardSound As Boolean
+        Private _fileStart As TimeSpan
 
         ''' <summary>
         ''' Picks the region (video) and the file name, then starts the capturer or the sound
@@ -90,6 +97,7 @@ Namespace Global.VideoDownloadCapture
         Public Sub StartRecording()
             Try
                 If RecStatus <> RecordingStatus.Stopped Then Return
+                isRestartedBySilience = False
                 If Func.ACA Is Nothing OrElse ASR Is Nothing Then
                     Tools.MsgBox.Show(Lang.recordErrorNotReady, MsgboxType.Critical, False)
                     Return
@@ -148,6 +156,8 @@ Namespace Global.VideoDownloadCapture
                     If Config.Recording_ScreenMinimize Then frmMain.HideMe()
                 Else
                     _soundParts.Clear()
+                    _heardSound = False
+                    _fileStart = TimeSpan.Zero
                     If Not StartSoundPart() Then
                         Tools.MsgBox.Show(Lang.recordErrorCoundNotStart, MsgboxType.Critical, False)
                         Return
@@ -212,9 +222,7 @@ Namespace Global.VideoDownloadCapture
                         frmMain.frmSelect = Nothing
                     End If
                 Else
-                    StopSoundPart()
-                    JoinSoundParts()
-                    If Config.Recording_AudioFilterEnable AndAlso _recordClock.Elapsed.TotalSeconds < Val(Config.Recording_AudioFilterSeconds) AndAlso File.Exists(_recordFile) Then File.Delete(_recordFile)
+                    EndSoundFile()
                 End If
                 Func.ACA.Stop()
                 frmMain.isScreenRecording = False
@@ -227,20 +235,44 @@ Namespace Global.VideoDownloadCapture
         End Sub
 
         ''' <summary>
-        ''' An unregistered sound recording ends at TrialSoundSeconds of recorded time.
+        ''' An unregistered sound recording ends at TrialSoundSeconds of recorded time, counted over
+        ''' all its files. With Recording_AudioSplitBySilence (offered while Recording_AudioDiscardSilence
+        ''' is on) a silence longer than Recording_AudioSplitSilenceMilliseconds after sound ends the
+        ''' file and the recording goes on in a new one.
         ''' </summary>
         Private Sub TimerRecord_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles TimerRecord.Tick
-            If Not _isVideo AndAlso Not Reg.Registered AndAlso _recordClock.Elapsed.TotalSeconds >= TrialSoundSeconds Then StopRecording()
+            Try
+                If _isVideo Then Return
+                If Not Reg.Registered AndAlso _recordClock.Elapsed.TotalSeconds >= TrialSoundSeconds Then
+                    StopRecording()
+                ElseIf RecStatus = RecordingStatus.Recording AndAlso Config.Recording_AudioDiscardSilence AndAlso Config.Recording_AudioSplitBySilence AndAlso _heardSound AndAlso (_recordClock.Elapsed - _lastSound).TotalMilliseconds > Val(Config.Recording_AudioSplitSilenceMilliseconds) Then
+                    EndSoundFile()
+                    isRestartedBySilience = True
+                    _heardSound = False
+                    _fileStart = _recordClock.Elapsed
+                    _recordFile = RecordFileName(".mp3")
+                    StartSoundPart()
+                    LoadRecordedFiles()
+                End If
+            Catch ex As Exception
+                Tools.log(ex.ToString, True)
+            End Try
+        End Sub
+
+        Private Sub ASR_VUMeterValueChange(ByVal sender As Object, ByVal e As AudioSoundRecorder.VUMeterValueChangeEventArgs) Handles ASR.VUMeterValueChange, _asr2.VUMeterValueChange
+            If Math.Max(e.nPeakLeft, e.nPeakRight) <= SilencePeak Then Return
+            _heardSound = True
+            _lastSound = _recordClock.Elapsed
         End Sub
 
         ''' <summary>
-        ''' A new name in Recording_OutputFolder (Auto), or the one the user gives (Ask); "" when
-        ''' cancelled.
+        ''' A new name in Recording_OutputFolder (Auto, and always for a file restarted by silence,
+        ''' named to the millisecond), or the one the user gives (Ask); "" when cancelled.
         ''' </summary>
         Private Function RecordFileName(ByVal ext As String) As String
             Directory.CreateDirectory(Config.Recording_OutputFolder)
-            Dim name As String = "Record_" & Tools.GetAutoNameFromTime(False) & ext
-            If Config.Recording_OutputNameType = RecordingFileNameType.Auto Then Return Path.Combine(Config.Recording_OutputFolder, name)
+            Dim name As String = "Record_" & Tools.GetAutoNameFromTime(isRestartedBySilience) & ext
+            If Config.Recording_OutputNameType = RecordingFileNameType.Auto OrElse isRestartedBySilience Then Return Path.Combine(Config.Recording_OutputFolder, name)
             Using dlg As New SaveFileDialog With {.InitialDirectory = Config.Recording_OutputFolder, .FileName = name, .Filter = "*" & ext & "|*" & ext}
                 If dlg.ShowDialog() = DialogResult.OK Then Return dlg.FileName
             End Using
@@ -272,6 +304,8 @@ Namespace Global.VideoDownloadCapture
                 recorders(i).InitRecordingSystem()
                 recorders(i).SetRecordingMode(AudioSoundRecorder.enumRecordingModes.CONTINUOUS_RECORDING)
                 recorders(i).EncodeFormatForRecording = AudioSoundRecorder.enumEncodingFormats.efPCM
+                recorders(i).DisplayVUMeter.Create(IntPtr.Zero)
+                recorders(i).DisplayVUMeter.Show(True)
                 Dim channel As Short = CShort(If(devices(i) = Func.ACA.RecordingDevice.MicrophoneID, Func.ACA.RecordingDevice.MicrophoneChannelID, Func.ACA.RecordingDevice.VirtualRecordingDevice_Channel_ID))
                 If recorders(i).StartFromDirectSoundDevice(devices(i), channel, part) <> AudioSoundRecorder.enumErrorCodes.NO_ERROR Then Return False
                 _soundParts.Add(part)
@@ -282,6 +316,16 @@ Namespace Global.VideoDownloadCapture
         Private Sub StopSoundPart()
             ASR.Stop()
             If _asr2 IsNot Nothing Then _asr2.Stop()
+        End Sub
+
+        ''' <summary>
+        ''' Completes the current sound file; it is dropped when shorter than
+        ''' Recording_AudioFilterSeconds while Recording_AudioFilterEnable is on.
+        ''' </summary>
+        Private Sub EndSoundFile()
+            StopSoundPart()
+            JoinSoundParts()
+            If Config.Recording_AudioFilterEnable AndAlso (_recordClock.Elapsed - _fileStart).TotalSeconds < Val(Config.Recording_AudioFilterSeconds) AndAlso File.Exists(_recordFile) Then File.Delete(_recordFile)
         End Sub
 
         ''' <summary>

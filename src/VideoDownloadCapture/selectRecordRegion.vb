@@ -492,6 +492,7 @@ Partial Public Class selectRecordRegion
             Me.pButtons.Visible = False
             '截取图片
             Me.FormBorderStyle = Windows.Forms.FormBorderStyle.None
+            Me.StartPosition = FormStartPosition.Manual
             Me.Bounds = Screen.GetBounds(Me)
             Me.TopMost = True
             _baseImage = GetDestopImage()
