@@ -425,7 +425,7 @@ Public Class frmMain
     End Sub
 
     Private hided As Boolean = False
-    Private Sub NotifyIcon_MouseDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles NotifyIcon.MouseDoubleClick
+    Private Sub NotifyIcon_MouseDoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NotifyIcon.MouseDoubleClick, NotifyIcon.BalloonTipClicked
         hided = False
         ActiveMe()
     End Sub
