@@ -126,6 +126,7 @@ Partial Class ctl_ScreenRecord
         'btnStartRecording
         '
         Me.btnStartRecording.Title = "Start recording"
+        Me.btnStartRecording.BackColor = System.Drawing.Color.FromArgb(83, 157, 193)
         Me.btnStartRecording.Location = New System.Drawing.Point(20, 160)
         Me.btnStartRecording.Name = "btnStartRecording"
         Me.btnStartRecording.Size = New System.Drawing.Size(130, 30)
@@ -133,6 +134,7 @@ Partial Class ctl_ScreenRecord
         'btnPause
         '
         Me.btnPause.Title = "Pause"
+        Me.btnPause.BackColor = System.Drawing.Color.FromArgb(83, 157, 193)
         Me.btnPause.Location = New System.Drawing.Point(160, 160)
         Me.btnPause.Name = "btnPause"
         Me.btnPause.Size = New System.Drawing.Size(130, 30)
@@ -140,6 +142,7 @@ Partial Class ctl_ScreenRecord
         'btnStopRecording
         '
         Me.btnStopRecording.Title = "Stop recording"
+        Me.btnStopRecording.BackColor = System.Drawing.Color.FromArgb(83, 157, 193)
         Me.btnStopRecording.Location = New System.Drawing.Point(300, 160)
         Me.btnStopRecording.Name = "btnStopRecording"
         Me.btnStopRecording.Size = New System.Drawing.Size(130, 30)
@@ -159,6 +162,7 @@ Partial Class ctl_ScreenRecord
         '
         Me.btnPlay.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.btnPlay.Title = "Play"
+        Me.btnPlay.BackColor = System.Drawing.Color.FromArgb(83, 157, 193)
         Me.btnPlay.Location = New System.Drawing.Point(20, 470)
         Me.btnPlay.Name = "btnPlay"
         Me.btnPlay.Size = New System.Drawing.Size(130, 30)
@@ -167,6 +171,7 @@ Partial Class ctl_ScreenRecord
         '
         Me.btnOpenFolder.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.btnOpenFolder.Title = "Open Folder"
+        Me.btnOpenFolder.BackColor = System.Drawing.Color.FromArgb(83, 157, 193)
         Me.btnOpenFolder.Location = New System.Drawing.Point(160, 470)
         Me.btnOpenFolder.Name = "btnOpenFolder"
         Me.btnOpenFolder.Size = New System.Drawing.Size(130, 30)
@@ -175,6 +180,7 @@ Partial Class ctl_ScreenRecord
         '
         Me.btnAddToConvert.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.btnAddToConvert.Title = "Add to Convert"
+        Me.btnAddToConvert.BackColor = System.Drawing.Color.FromArgb(83, 157, 193)
         Me.btnAddToConvert.Location = New System.Drawing.Point(300, 470)
         Me.btnAddToConvert.Name = "btnAddToConvert"
         Me.btnAddToConvert.Size = New System.Drawing.Size(130, 30)
