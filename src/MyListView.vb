@@ -255,8 +255,16 @@ Public Class MyListView
         PlaceEmbeddedControls()
     End Sub
 
+    ''' <summary>
+    ''' Mono leaves the header and the embedded controls unshown when the rows were added while the
+    ''' window was hidden (frmMain loads hidden); an empty update lays the list out again.
+    ''' </summary>
     Protected Overrides Sub OnVisibleChanged(ByVal e As EventArgs)
         MyBase.OnVisibleChanged(e)
+        If isMono AndAlso Me.Visible AndAlso Me.IsHandleCreated Then
+            Me.BeginUpdate()
+            Me.EndUpdate()
+        End If
         PlaceEmbeddedControls()
     End Sub
 
