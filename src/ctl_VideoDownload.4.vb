@@ -211,7 +211,8 @@ Partial Public Class ctl_VideoDownload
                 End With
             End If
 
-            item_video.Status = DownloadStatus.Waitting
+            ' With Config.DownloadAutoStart off the row waits paused until Start is chosen.
+            item_video.Status = If(Config.DownloadAutoStart, DownloadStatus.Waitting, DownloadStatus.Paused)
         Catch ex As Exception
             Tools.log(ex.ToString, True)
         End Try
