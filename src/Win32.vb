@@ -47,7 +47,9 @@ Public Class Win32
         If hWndParent = IntPtr.Zero Then
             Dim forms As List(Of Form) = Application.OpenForms.Cast(Of Form).Reverse.ToList
             For Each f As Form In forms.Where(Function(x) x.TopMost).Concat(forms.Where(Function(x) Not x.TopMost))
-                If Skipped(f, uFlags) Then Continue For
+                ' Mono disables every form but the modal one while a dialog is shown, so only the
+                ' modal form's own Enabled counts at this level.
+                If Skipped(f, If(f.Modal, uFlags, uFlags And Not ChildWindowFromPointExFlags.CWP_SKIPDISABLED)) Then Continue For
                 If f.Bounds.Contains(p) Then Return f.Handle
             Next
             Return IntPtr.Zero
