@@ -43,6 +43,11 @@ Public Class SystemOperation
     ''' in order: open the token, look up the privilege's LUID, enable it, then exit.
     ''' </summary>
     Public Shared Sub ShutDown()
+        ' Off Windows there is no ExitWindowsEx; the system's shutdown program powers off.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Process.Start("shutdown", "-h now")
+            Return
+        End If
         Dim hproc As IntPtr = GetCurrentProcess()
         Dim htok As IntPtr = IntPtr.Zero
         Dim retVal As Boolean = OpenProcessToken(hproc, TOKEN_ADJUST_PRIVILEGES Or TOKEN_QUERY, htok)
