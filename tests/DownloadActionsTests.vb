@@ -104,6 +104,30 @@ Public Class DownloadActionsTests
     End Sub
 
     <Fact>
+    Public Sub WithAutoStartOffAnAddedRowWaitsPausedUntilStarted()
+        Dim autoStart As Boolean = Config.DownloadAutoStart
+        Try
+            Config.DownloadAutoStart = False
+            File.WriteAllBytes(Path.Combine(media, "manual.mp4"), New Byte(199999) {})
+            tab.Add2Download(GarvoVia.FromType.QUERY, "", address & "manual.mp4", False)
+            Dim item As ctl_download_item = Row("manual.mp4")
+            For i As Integer = 1 To 50
+                Windows.Forms.Application.DoEvents()
+                Threading.Thread.Sleep(20)
+            Next
+            Assert.Equal(DownloadStatus.Paused, item.Status)
+            Assert.False(File.Exists(item.FullName))
+
+            SelectOnly(item)
+            tab.menuStart.PerformClick()
+            PumpUntil(Function() item.Status = DownloadStatus.Complete)
+            Assert.Equal(DownloadStatus.Complete, item.Status)
+        Finally
+            Config.DownloadAutoStart = autoStart
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub MenuItemsFollowTheStatesOfTheSelectedRowsAndPauseStartThem()
         Dim done As ctl_download_item = Downloaded("state.mp4", 20000)
         Config.DownloadMaxCount = 0

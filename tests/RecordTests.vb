@@ -134,4 +134,47 @@ Public Class RecordTests
         Assert.True(main.tabConvert.Visible)
         GetType(Windows.Forms.Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(main.btn_tabDownload, {EventArgs.Empty})
     End Sub
+
+    ''' <summary>
+    ''' "Select window": the picker, shown as a modal dialog, finds the program's window under the
+    ''' cursor and the recording takes that window's size.
+    ''' </summary>
+    <Fact>
+    Public Sub SelectWindowRecordsTheWindowUnderTheCursor()
+        Dim folder As String = NewFolder()
+        Dim main As frmMain = OpenTab(folder)
+        Dim tab As ctl_ScreenRecord = main.tabRecord
+        tab.rbRecordScreen.Checked = True
+        tab.cmbRegion.SelectedIndex = 2
+
+        Dim picked As Rectangle
+        Dim pick As New Windows.Forms.Timer With {.Interval = 300}
+        AddHandler pick.Tick, Sub()
+                                  For Each f As Windows.Forms.Form In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).ToList
+                                      If TypeOf f Is frmPrevewSelectedWindow AndAlso f.Visible Then
+                                          pick.Stop()
+                                          f.Close()
+                                      End If
+                                      Dim sel As selectRecordRegion = TryCast(f, selectRecordRegion)
+                                      If sel Is Nothing OrElse Not sel.Visible OrElse sel.Enabled Then Continue For
+                                      ' The cursor over the middle of the main window, then the hook's move and a click.
+                                      Windows.Forms.Cursor.Position = New Point(main.Left + main.Width \ 2, main.Top + main.Height \ 2)
+                                      Dim p As Point = Windows.Forms.Cursor.Position
+                                      GetType(selectRecordRegion).GetMethod("m_MHook_MHookEvent", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(sel, {Nothing, New MHookEventArgs(ButtonStatus.None, p.X, p.Y)})
+                                      sel.Enabled = True
+                                      GetType(Windows.Forms.Control).GetMethod("OnMouseUp", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(sel, {New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0)})
+                                      picked = sel.SelectedImageRect
+                                      If picked.IsEmpty Then sel.DialogResult = Windows.Forms.DialogResult.Cancel Else sel.btnOK.PerformClick()
+                                  Next
+                              End Sub
+        pick.Start()
+        tab.StartRecording()
+        pick.Dispose()
+        Assert.False(picked.IsEmpty)
+        Assert.True(Rectangle.Intersect(picked, main.Bounds) = picked)
+        Assert.Equal(RecordingStatus.Recording, tab.RecStatus)
+        Pump(1500)
+        tab.StopRecording()
+        Assert.Equal((picked.Width And Not 1) & "," & (picked.Height And Not 1), Probe(Directory.GetFiles(folder).Single, "stream=width,height"))
+    End Sub
 End Class
