@@ -48,8 +48,9 @@ Public Class RecorderProxy
     Public Sub [Stop]()
         Try
             If _listener Is Nothing Then Exit Sub
-            _listener.Stop()
+            Dim listener As TcpListener = _listener
             _listener = Nothing
+            listener.Stop()
         Catch ex As Exception
             Tools.log(ex.ToString, True)
         End Try

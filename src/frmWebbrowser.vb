@@ -36,12 +36,9 @@ Public Class frmWebbrowser
     End Sub
 
     ''' <summary>
-    ''' frmMain keeps this one window and shows it again, so closing only hides it.
+    ''' Closing ends the window, so the next OpenAdvancedRecorder starts the recorder and a new one.
     ''' </summary>
-    Private Sub frmWebbrowser_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
-        If e.CloseReason = CloseReason.UserClosing Then
-            e.Cancel = True
-            Hide()
-        End If
+    Private Sub frmWebbrowser_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        If frmMain.frmBrowser Is Me Then frmMain.frmBrowser = Nothing
     End Sub
 End Class

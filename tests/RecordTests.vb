@@ -144,6 +144,7 @@ Public Class RecordTests
         Dim folder As String = NewFolder()
         Dim main As frmMain = OpenTab(folder)
         Dim tab As ctl_ScreenRecord = main.tabRecord
+        main.ChangeTab(StreamingVideoRecorder.Tab.Record)
         tab.rbRecordScreen.Checked = True
         tab.cmbRegion.SelectedIndex = 2
 
@@ -157,8 +158,8 @@ Public Class RecordTests
                                       End If
                                       Dim sel As selectRecordRegion = TryCast(f, selectRecordRegion)
                                       If sel Is Nothing OrElse Not sel.Visible OrElse sel.Enabled Then Continue For
-                                      ' The cursor over the middle of the main window, then the hook's move and a click.
-                                      Windows.Forms.Cursor.Position = New Point(main.Left + main.Width \ 2, main.Top + main.Height \ 2)
+                                      ' The cursor over the tab's file list (the hidden Download tab lies under it), then the hook's move and a click.
+                                      Windows.Forms.Cursor.Position = tab.lvRecordedFiles.PointToScreen(New Point(tab.lvRecordedFiles.Width \ 2, tab.lvRecordedFiles.Height \ 2))
                                       Dim p As Point = Windows.Forms.Cursor.Position
                                       GetType(selectRecordRegion).GetMethod("m_MHook_MHookEvent", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(sel, {Nothing, New MHookEventArgs(ButtonStatus.None, p.X, p.Y)})
                                       sel.Enabled = True
@@ -171,7 +172,7 @@ Public Class RecordTests
         tab.StartRecording()
         pick.Dispose()
         Assert.False(picked.IsEmpty)
-        Assert.True(Rectangle.Intersect(picked, main.Bounds) = picked)
+        Assert.Equal(tab.RectangleToScreen(tab.lvRecordedFiles.Bounds), picked)
         Assert.Equal(RecordingStatus.Recording, tab.RecStatus)
         Pump(1500)
         tab.StopRecording()

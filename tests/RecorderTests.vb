@@ -152,10 +152,15 @@ Public Class RecorderTests
         Assert.Equal(clip2, File.ReadAllBytes(found(1).FullName))
         Assert.Equal(1, Application.OpenForms.OfType(Of frmFoundMedia).Count)
 
+        Dim logText As Func(Of String) = Function() If(File.Exists(Config.filelog), File.ReadAllText(Config.filelog), "")
+        Dim logged As String = logText()
         ClickRecordLink()
         Assert.False(tab.isCapturing)
         Assert.Equal(Lang.downloadEnableRecorder, tab.llRecordOnOff.Text)
         Assert.Throws(Of SocketException)(Sub() Call New TcpClient("127.0.0.1", proxyPort).Close())
+        ' The listener's end is no fault and is not logged.
+        Threading.Thread.Sleep(500)
+        Assert.DoesNotContain("RecorderProxy.Listen", logText().Substring(logged.Length))
         ' Exit calls it again.
         tab.StopRecord()
         Assert.False(tab.isCapturing)
@@ -185,10 +190,13 @@ Public Class RecorderTests
         Assert.True(w.lblNotice.Visible)
         Assert.Contains("127.0.0.1:" & proxyPort, w.lblNotice.Text)
         w.Close()
-        Assert.False(w.IsDisposed)
+        Assert.Null(main.frmBrowser)
+        ' Turned off, then opened again: the recorder is on again, in a new window.
+        ClickRecordLink()
         main.OpenAdvancedRecorder()
-        Assert.Same(w, main.frmBrowser)
-        Assert.True(w.Visible)
-        w.Hide()
+        Assert.True(tab.isCapturing)
+        Assert.Equal(Lang.downloadDisableRecorder, tab.llRecordOnOff.Text)
+        Assert.NotSame(w, main.frmBrowser)
+        main.frmBrowser.Close()
     End Sub
 End Class

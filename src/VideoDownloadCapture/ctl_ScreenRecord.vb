@@ -149,7 +149,8 @@ Namespace Global.VideoDownloadCapture
                         .OutputFileName = _recordFile
                         .Run()
                     End With
-                    If Config.Recording_ShowBoundary Then
+                    ' The capture follows the mouse Around mouse, so no frame stands at its first spot.
+                    If Config.Recording_ShowBoundary AndAlso area <> BytescoutScreenCapturingLib.CaptureAreaType.catMouse Then
                         frmMain.frmSelect = New frmSelection(_recordRect)
                         frmMain.frmSelect.Show()
                     End If

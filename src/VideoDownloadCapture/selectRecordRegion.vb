@@ -1211,7 +1211,7 @@ Partial Public Class selectRecordRegion
                     '屏幕坐标转工作区客户区坐标
                     Win32.ScreenToClient(hChildWnd, mousePos)
                     '获得父窗体下的子窗体
-                    hChildWnd = Win32.ChildWindowFromPoint(hChildWnd, mousePos)
+                    hChildWnd = Win32.ChildWindowFromPointEx(hChildWnd, mousePos, Win32.ChildWindowFromPointExFlags.CWP_SKIPINVISIBLE)
                     If hChildWnd = IntPtr.Zero OrElse hChildWnd = hTempWnd Then
                         Exit While
                     End If
