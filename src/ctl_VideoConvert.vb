@@ -426,7 +426,6 @@ Public Class ctl_VideoConvert
             ' The shared list is cleared only after every file has been handled. AddFiles must not
             ' be entered again until the dialog closes.
             AddFiles_FileNames = Nothing
-            PanelConvertItems.ResumeLayout()
             Me.Invoke(DoSomething, "close_loading_files_window", Nothing)
         Catch ex As Exception
             Tools.log(ex.ToString, True)
@@ -820,6 +819,8 @@ Public Class ctl_VideoConvert
                     TimerGetPreview.Enabled = True
                 Case "close_loading_files_window"
                     Try
+                        ' The rows are laid out here, on the UI thread, once the files are in.
+                        PanelConvertItems.ResumeLayout()
                         frmConvert_AddingFile.Close()
                     Catch ex As Exception
                     End Try

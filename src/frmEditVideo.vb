@@ -406,13 +406,13 @@ Partial Public Class frmEditVideo
 
     Private Sub nudSubtitlePos_ValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles nudSubtitlePos.ValueChanged
         If Not Mplayer Is Nothing Then
+            _subtitle.Pos = CInt(nudSubtitlePos.Value)
             If Not Mplayer.HasExited Then
                 Mplayer.SubtitlePosition(CInt(nudSubtitlePos.Value))
                 If Not li Is Nothing Then
                     RestartPlay()
                 End If
             End If
-            _subtitle.Pos = CInt(nudSubtitlePos.Value)
         End If
     End Sub
 

@@ -211,10 +211,13 @@ Public Class ConvertTests
         Assert.Empty(Items(t))
 
         ' A dropped list with a filtered file in front of a media file adds the media file.
-        Dim data As New Windows.Forms.DataObject(Windows.Forms.DataFormats.FileDrop, New String() {text, good})
+        ' Files added together lie one under another.
+        Dim good2 As String = Clip("good2.mp4", 2, "160x120"), good3 As String = Clip("good3.mp4", 2, "160x120")
+        Dim data As New Windows.Forms.DataObject(Windows.Forms.DataFormats.FileDrop, New String() {text, good, good2, good3})
         Dim drop As New Windows.Forms.DragEventArgs(data, 0, 0, 0, Windows.Forms.DragDropEffects.Link, Windows.Forms.DragDropEffects.Link)
         GetType(ctl_VideoConvert).GetMethod("ListView_Convert_DragDrop", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(t, {t.PanelConvertItems, drop})
-        Assert.Equal({good}, Items(t).Select(Function(i) i.InputFullName).ToArray)
+        Assert.Equal({good, good2, good3}, Items(t).Select(Function(i) i.InputFullName).ToArray)
+        Assert.True(Items(t)(0).Bottom <= Items(t)(1).Top AndAlso Items(t)(1).Bottom <= Items(t)(2).Top, String.Join(",", Items(t).Select(Function(i) i.Top)))
     End Sub
 #End Region
 
@@ -268,7 +271,12 @@ Public Class ConvertTests
 
         ' Cancel: the row keeps its settings.
         Dim trim As TrimInfo = item.Trim, crop As CropInfo = item.Crop
+        Dim restarted As String = Nothing
         OnDialog(Of frmEditVideo)(Sub(f)
+                                      ' A new subtitle position restarts the preview with it.
+                                      f.cbSubtitle.Checked = True
+                                      f.nudSubtitlePos.Value = 30
+                                      restarted = CStr(GetType(Mplayer).GetField("_arguments", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f.player.Mplayer))
                                       f.cbTrim.Checked = True
                                       f.dtpTrimEndTime.Value = Today.AddSeconds(4)
                                       f.cbCrop.Checked = True
@@ -276,6 +284,7 @@ Public Class ConvertTests
                                       Click(f.btnCancel)
                                   End Sub)
         Click(t.btnVideoEdit)
+        Assert.Contains("-subpos 30", restarted)
         Assert.Same(trim, item.Trim)
         Assert.Same(crop, item.Crop)
         Assert.False(item.Trim.Enabled)

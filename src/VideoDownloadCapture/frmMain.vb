@@ -110,11 +110,18 @@ Public Class frmMain
 
 #Region " Form Move "
     Private Sub btnResize_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnResize.MouseDown
+        ' Off Windows there is no system size loop (the message ends as a close): btnResize_MouseMove
+        ' sizes the form, keeping the grab point's distance to its bottom-right corner.
+        mouse_offset = New Point(Me.Width - MousePosition.X, Me.Height - MousePosition.Y)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Return
         ReleaseCapture()
         ' &HF008 is the SC_SIZE system command combined with the bottom-right edge code. Capture
         ' is released first because the PictureBox holds the mouse from MouseDown, and the system
         ' size loop would not get the drag otherwise.
         SendMessage(Me.Handle, WM_SYSCOMMAND, &HF008&, 0)
+    End Sub
+    Private Sub btnResize_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnResize.MouseMove
+        If e.Button = Windows.Forms.MouseButtons.Left Then Me.Size = New Size(MousePosition.X + mouse_offset.X, MousePosition.Y + mouse_offset.Y)
     End Sub
 #End Region
 
