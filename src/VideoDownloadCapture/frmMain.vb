@@ -121,7 +121,7 @@ Public Class frmMain
         SendMessage(Me.Handle, WM_SYSCOMMAND, &HF008&, 0)
     End Sub
     Private Sub btnResize_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnResize.MouseMove
-        If e.Button = Windows.Forms.MouseButtons.Left Then Me.Size = New Size(MousePosition.X + mouse_offset.X, MousePosition.Y + mouse_offset.Y)
+        If e.Button = Windows.Forms.MouseButtons.Left Then Me.Size = New Size(Math.Max(MinimumSize.Width, MousePosition.X + mouse_offset.X), Math.Max(MinimumSize.Height, MousePosition.Y + mouse_offset.Y))
     End Sub
 #End Region
 
