@@ -46,6 +46,7 @@ Public Class frmDownloadFormat
         Try
             Me.TopMost = True
             Me.ChangeLanguageText()
+            Me.ckDontShowAgain.Checked = Not Config.VideoFormatConfirm
 
             ' Each tab must hold only its item controls. Any other control fails the cast, and the
             ' catch then skips the rest of Load.

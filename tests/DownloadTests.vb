@@ -71,6 +71,45 @@ Public Class DownloadTests
         End While
     End Sub
 
+    ''' <summary>
+    ''' The format button opens the dialog at the typed URL's site; OK keeps the chosen format and
+    ''' the "don't ask again" box, and the dialog shows both when it opens again.
+    ''' </summary>
+    <Fact>
+    Public Sub ChosenFormatAndDontAskAgainAreKeptAndShownAgain()
+        Dim savedFormat As GarvoVia.VimeoVideoFormat = Config.VimeoVideoFormat, savedConfirm As Boolean = Config.VideoFormatConfirm
+        Dim seen As New List(Of String)
+        Dim answer As New Windows.Forms.Timer With {.Interval = 200}
+        AddHandler answer.Tick, Sub()
+                                    Dim f As frmDownloadFormat = Windows.Forms.Application.OpenForms.OfType(Of frmDownloadFormat).FirstOrDefault(Function(x) x.Visible)
+                                    If f Is Nothing Then Exit Sub
+                                    answer.Stop()
+                                    Dim items As ctl_video_quality_item_vimeo() = f.tabVimeo.Controls.OfType(Of ctl_video_quality_item_vimeo).ToArray
+                                    seen.Add(f.tabControl.SelectedTab.Name & " " & f.ckDontShowAgain.Checked & " " & items.Single(Function(x) x.Selected).VideoFormat.ToString)
+                                    If seen.Count = 1 Then
+                                        items.First(Function(x) Not x.Selected).Selected = True
+                                        f.ckDontShowAgain.Checked = True
+                                    End If
+                                    GetType(Windows.Forms.Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(If(seen.Count = 1, f.btnOK, f.btnCancel), {EventArgs.Empty})
+                                End Sub
+        Try
+            Config.VideoFormatConfirm = True
+            tab.txtUrl.Text = "http://vimeo.com/12345"
+            For Each i As Integer In {1, 2}
+                answer.Start()
+                GetType(Windows.Forms.Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(tab.btnDownloadFormartSelect, {EventArgs.Empty})
+            Next
+            Assert.NotEqual(savedFormat, Config.VimeoVideoFormat)
+            Assert.False(Config.VideoFormatConfirm)
+            Assert.Equal({"tabVimeo False " & savedFormat.ToString, "tabVimeo True " & Config.VimeoVideoFormat.ToString}, seen.ToArray)
+        Finally
+            answer.Dispose()
+            tab.txtUrl.Text = ""
+            Config.VimeoVideoFormat = savedFormat
+            Config.VideoFormatConfirm = savedConfirm
+        End Try
+    End Sub
+
     <Fact>
     Public Sub TypedUrlDownloadsTheSameBytesIntoTheDownloadFolder()
         Dim data As Byte() = MakeFile("typed clip.mp4", 700000)

@@ -129,6 +129,11 @@ Public Class RecordTests
         Assert.InRange(Double.Parse(Probe(sound, "format=duration"), Globalization.CultureInfo.InvariantCulture), 2.5, 3.8)
 
         tab.lvRecordedFiles.Items(0).Selected = True
+        ' Play opens the program's player on the file.
+        GetType(Windows.Forms.Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(tab.btnPlay, {EventArgs.Empty})
+        Dim player As frmPlayer = Windows.Forms.Application.OpenForms.OfType(Of frmPlayer).Single
+        Assert.Equal(Path.GetFileName(sound), player.Text)
+        player.Close()
         GetType(Windows.Forms.Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(tab.btnAddToConvert, {EventArgs.Empty})
         Pump(1500)
         Assert.True(main.tabConvert.Visible)

@@ -394,10 +394,19 @@ Namespace Global.VideoDownloadCapture
             StopRecording()
         End Sub
 
+        ''' <summary>
+        ''' Plays the first selected file in the player window, as the Download tab does.
+        ''' </summary>
         Private Sub btnPlay_MyClick(ByVal sender As Object, ByVal e As EventArgs) Handles btnPlay.MyClick, lvRecordedFiles.DoubleClick
-            For Each f As String In SelectedFiles()
-                Tools.OpenFolder(f)
-            Next
+            Try
+                Dim files As String() = SelectedFiles()
+                If files.Length = 0 Then Return
+                Dim f As New frmPlayer
+                f.Init(files(0))
+                f.Show()
+            Catch ex As Exception
+                Tools.log(ex.ToString, True)
+            End Try
         End Sub
 
         Private Sub btnOpenFolder_MyClick(ByVal sender As Object, ByVal e As EventArgs) Handles btnOpenFolder.MyClick
