@@ -445,7 +445,7 @@ Public Class ctl_VideoConvert
                 If item.Selected Then
                     If Config.ConvertDeleteConfirm Then
                         Dim Msg As String = Lang.commRemoveConfirm
-                        If Tools.MsgBox.Show(Msg, MsgboxType.Query, False) = Windows.Forms.DialogResult.Yes Then
+                        If Tools.MsgBox.Show(Msg, MsgboxType.Query, True) = Windows.Forms.DialogResult.Yes Then
                             _remove(item)
                             RemoveSelected = True
                             ' The dialog's checkbox turns the confirmation off for later removals.
@@ -939,6 +939,9 @@ Public Class ctl_VideoConvert
                     Dim Preset As Converter.Profile.Preset = Settings.Preset
                     .ChangeSelectedIndex(Profile, Preset)
                     ctlProfile.RefreshPreset(Profile, Preset)
+                    ' Kept like a preset picked from the list (onPresetClick).
+                    Config.ConvertProfileFormat = .Profile.Format
+                    Config.ConvertPresetName = .Preset.PresetName
                 End If
             End With
         Catch ex As Exception

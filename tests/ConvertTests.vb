@@ -171,7 +171,7 @@ Public Class ConvertTests
     Public Sub PresetEditedAndSavedIsReadBack()
         Dim t As ctl_VideoConvert = Tab()
         Dim custom As String = Path.Combine(Config.UserAppDataPath, "custom_presets.xml")
-        Dim saved As String = If(File.Exists(custom), File.ReadAllText(custom), Nothing)
+        Dim saved As String = If(File.Exists(custom), File.ReadAllText(custom), Nothing), savedPreset As String = Config.ConvertPresetName
         Try
             t.ctlProfile.InitSelectedProfileAndPreset("MP4", "Same as source")
             Dim name As String = "Test " & Guid.NewGuid.ToString("N").Substring(0, 6)
@@ -183,6 +183,8 @@ Public Class ConvertTests
                                        End Sub)
             Click(t.btnSetting)
             Assert.Equal(name, t.cmbProfile.Preset.PresetName)
+            ' The preset chosen here is the one the next start picks.
+            Assert.Equal(name, Config.ConvertPresetName)
 
             Converter.Profile.SaveCustomPreset()
             Dim read As Converter.Profile.Preset = New Converter.Profile().ReadProfile().First(Function(p) p.Format = "MP4").Presets.Find(Function(p) p.PresetName = name)
@@ -194,6 +196,37 @@ Public Class ConvertTests
         Finally
             Func.ProfileConvert.First(Function(p) p.Format = "MP4").Presets.RemoveAll(Function(p) p.IsCustom AndAlso p.PresetName.StartsWith("Test "))
             If saved Is Nothing Then File.Delete(custom) Else File.WriteAllText(custom, saved)
+            Config.ConvertPresetName = savedPreset
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Remove asks first; "Don't show this again" with Yes removes the row and turns the question
+    ''' off.
+    ''' </summary>
+    <Fact>
+    Public Sub RemoveAsksAndItsDontShowBoxTurnsTheQuestionOff()
+        Dim t As ctl_VideoConvert = Tab()
+        t.Add({Clip("r1.mp4", 2, "160x120"), Clip("r2.mp4", 2, "160x120")})
+        Dim answer As New Windows.Forms.Timer With {.Interval = 200}
+        AddHandler answer.Tick, Sub()
+                                    Dim box As Windows.Forms.Form = Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).FirstOrDefault(Function(f) f.GetType Is GetType(Windows.Forms.Form) AndAlso f.Visible)
+                                    If box Is Nothing Then Exit Sub
+                                    answer.Stop()
+                                    Dim dontShow As Windows.Forms.CheckBox = box.Controls.OfType(Of Windows.Forms.CheckBox).Single
+                                    If dontShow.Visible Then dontShow.Checked = True
+                                    box.DialogResult = Windows.Forms.DialogResult.Yes
+                                End Sub
+        Try
+            Config.ConvertDeleteConfirm = True
+            Items(t)(1).Selected = True
+            answer.Start()
+            Click(t.btnRemove)
+            Assert.Equal({"r1.mp4"}, Items(t).Select(Function(i) Path.GetFileName(i.InputFullName)).ToArray)
+            Assert.False(Config.ConvertDeleteConfirm)
+        Finally
+            answer.Dispose()
+            Config.ConvertDeleteConfirm = True
         End Try
     End Sub
 
