@@ -128,6 +128,19 @@ Public Class RecordTests
         Assert.EndsWith(".mp3", sound)
         Assert.InRange(Double.Parse(Probe(sound, "format=duration"), Globalization.CultureInfo.InvariantCulture), 2.5, 3.8)
 
+        ' With silence dropped, a recording that heard no sound (none plays here) leaves no file.
+        Config.Recording_AudioDiscardSilence = True
+        tab.rbRecordAudio.Checked = True
+        Try
+            tab.StartRecording()
+            Pump(1000)
+            tab.StopRecording()
+        Finally
+            tab.rbRecordScreen.Checked = True
+            Config.Recording_AudioDiscardSilence = False
+        End Try
+        Assert.Equal({sound}, Directory.GetFiles(folder))
+
         tab.lvRecordedFiles.Items(0).Selected = True
         ' Play opens the program's player on the file.
         GetType(Windows.Forms.Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(tab.btnPlay, {EventArgs.Empty})

@@ -321,12 +321,13 @@ Namespace Global.VideoDownloadCapture
 
         ''' <summary>
         ''' Completes the current sound file; it is dropped when shorter than
-        ''' Recording_AudioFilterSeconds while Recording_AudioFilterEnable is on.
+        ''' Recording_AudioFilterSeconds while Recording_AudioFilterEnable is on, and when no sound
+        ''' was heard while Recording_AudioDiscardSilence is on (nothing is left of it).
         ''' </summary>
         Private Sub EndSoundFile()
             StopSoundPart()
             JoinSoundParts()
-            If Config.Recording_AudioFilterEnable AndAlso (_recordClock.Elapsed - _fileStart).TotalSeconds < Val(Config.Recording_AudioFilterSeconds) AndAlso File.Exists(_recordFile) Then File.Delete(_recordFile)
+            If ((Config.Recording_AudioFilterEnable AndAlso (_recordClock.Elapsed - _fileStart).TotalSeconds < Val(Config.Recording_AudioFilterSeconds)) OrElse (Config.Recording_AudioDiscardSilence AndAlso Not _heardSound)) AndAlso File.Exists(_recordFile) Then File.Delete(_recordFile)
         End Sub
 
         ''' <summary>
