@@ -23,8 +23,9 @@ Public Class frmSelection
             _isPause = value
 
             lblPause.Visible = _isPause
-            ' The top strip grows over the area's top edge to show the label while nothing is recorded.
-            Me.Height = If(_isPause, lblPause.Bottom, line_width)
+            ' The top strip grows over the area's top-left corner, as wide as the label, to show it
+            ' while nothing is recorded; the rest of the area (a tray in it) stays reachable.
+            Me.Size = If(_isPause, New Size(lblPause.Right, lblPause.Bottom), New Size(_SelectionRect.Width + line_width * 2, line_width))
 
             lblPause.Text = Lang.btnPause
         End Set

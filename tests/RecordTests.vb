@@ -85,6 +85,8 @@ Public Class RecordTests
         Pump(1500)
         main.menuTrayStartRecording.PerformClick()
         Assert.Equal(RecordingStatus.Paused, tab.RecStatus)
+        ' The paused label covers only its own corner of the area.
+        Assert.InRange(main.frmSelect.Width, main.frmSelect.lblPause.Right, 100)
         main.menuTray.Show(0, 0)
         Assert.Equal(Lang.btnResume, main.menuTrayStartRecording.Text)
         Assert.True(main.menuTrayStopRecording.Enabled)

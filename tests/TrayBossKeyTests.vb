@@ -69,6 +69,13 @@ Public Class TrayBossKeyTests
             Assert.True(PumpUntil(Function() Not main.Visible And Not main.NotifyIcon.Visible), "the boss key did not hide the window")
             PressCtrlAltJ()
             Assert.True(PumpUntil(Function() main.Visible And main.NotifyIcon.Visible And main.Opacity = 1), "the boss key did not bring the hidden window back")
+            ' Shown again from the tray menu (ActiveMe) after closing to the tray, one press hides it.
+            main.HideMe()
+            main.ActiveMe()
+            PressCtrlAltJ()
+            Assert.True(PumpUntil(Function() Not main.Visible), "the boss key did not hide the window shown from the tray")
+            PressCtrlAltJ()
+            PumpUntil(Function() main.Visible And main.Opacity = 1)
         Finally
             t.Dispose()
             Config.HotkeyEnable = CBool(old(0)) : Config.HotkeyBoss = CStr(old(1))

@@ -183,6 +183,7 @@ Public Class frmMain
     ''' </summary>
     Public Sub ActiveMe()
         MyBase.Show()
+        hided = False
         If maximized Then
             Me.WindowState = FormWindowState.Maximized
         Else
