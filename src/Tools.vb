@@ -90,17 +90,24 @@ Public Module Tools
                     Next
                 End Using
                 ms.Position = 0
-                My.Computer.Audio.Play(ms, AudioPlayMode.BackgroundLoop)
+                If HasSoundCard() Then My.Computer.Audio.Play(ms, AudioPlayMode.BackgroundLoop)
             Catch ex As Exception
                 Tools.log(ex.ToString, True)
             End Try
         End Sub
         Public Shared Sub Question()
-            Media.SystemSounds.Question.Play()
+            If HasSoundCard() Then Media.SystemSounds.Question.Play()
         End Sub
         Public Shared Sub Critical()
-            Media.SystemSounds.Hand.Play()
+            If HasSoundCard() Then Media.SystemSounds.Hand.Play()
         End Sub
+        ''' <summary>
+        ''' Mono's player loops without end, at full load, where ALSA has no sound card, so sounds
+        ''' are played only where one is (always on Windows).
+        ''' </summary>
+        Private Shared Function HasSoundCard() As Boolean
+            Return Environment.OSVersion.Platform <> PlatformID.Unix OrElse (Directory.Exists("/proc/asound") AndAlso Directory.GetDirectories("/proc/asound", "card*").Length > 0)
+        End Function
     End Class
 
     ''' <summary>

@@ -132,7 +132,8 @@ Namespace BytescoutScreenCapturingLib
             If filters.Count > 0 Then args &= " -filter_complex """ & String.Join(";", filters) & """"
             args &= videoMap & audioMap
             Dim codec As String = If(VideoCodecs.Contains(CurrentWMVVideoCodecName), CurrentWMVVideoCodecName, If(VideoCodecs.Count > 0, VideoCodecs(0), "mpeg4"))
-            args &= " -c:v " & codec & If(codec = "libx264", " -preset ultrafast", "") & " -pix_fmt yuv420p"
+            ' A fixed output rate gives every part the same time base, which Stop's concat copy needs.
+            args &= " -c:v " & codec & If(codec = "libx264", " -preset ultrafast", "") & " -pix_fmt yuv420p -r " & FPS.ToString(CultureInfo.InvariantCulture)
             If WMVVideoBitrate > 0 Then args &= " -b:v " & WMVVideoBitrate
             If audioMap <> "" AndAlso CurrentWMVAudioCodec >= 0 AndAlso CurrentWMVAudioCodec < AudioCodecs.Count Then
                 args &= " -c:a " & AudioCodecs(CurrentWMVAudioCodec)

@@ -669,6 +669,12 @@ Public Class frmMain
         ' uncovered.
         Me.MaximizedBounds = My.Computer.Screen.WorkingArea
         Config.Read()
+        ' The window comes back as ExitApplication and change_window_state left it.
+        If Config.LocationFrmMain <> Point.Empty Then
+            Me.StartPosition = FormStartPosition.Manual
+            Me.Bounds = New Rectangle(Config.LocationFrmMain, Config.SizeFrmMain)
+        End If
+        If Config.AppMaximized Then Me.WindowState = FormWindowState.Maximized
 
         AddHandler GarvoVia.GarvoVia.onDidUpdateVideListFromServer, AddressOf tabDownload.Init_SupportedVideoWeb
 
