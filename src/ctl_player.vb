@@ -135,6 +135,7 @@ Public Class ctl_player
             LayoutVideo()
             panelVideo.Visible = (MediaType <> Mplayer.MediaFileType.AudioOnly)
             Mplayer.WindowHandle = panelVideo.Handle
+            MakeCropEdges()
             _wasPlaying = True
             timerPosition.Start()
         Catch ex As Exception
@@ -222,16 +223,24 @@ Public Class ctl_player
     ''' </summary>
     Private _cropEdges As Panel() = Nothing
 
+    ''' <summary>
+    ''' Creates the edges once, with their windows, before the player first draws into the panel:
+    ''' once mplayer -wid has ended, X refuses new child windows of the panel (no colormap left).
+    ''' </summary>
+    Private Sub MakeCropEdges()
+        If _cropEdges IsNot Nothing Then Exit Sub
+        _cropEdges = New Panel() {New Panel, New Panel, New Panel, New Panel}
+        For Each edge As Panel In _cropEdges
+            edge.BackColor = Color.Yellow
+            edge.Visible = False
+            panelVideo.Controls.Add(edge)
+            Dim handle As IntPtr = edge.Handle
+        Next
+    End Sub
+
     Private Sub panelVideo_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles panelVideo.Paint
         Try
-            If _cropEdges Is Nothing Then
-                _cropEdges = New Panel() {New Panel, New Panel, New Panel, New Panel}
-                For Each edge As Panel In _cropEdges
-                    edge.BackColor = Color.Yellow
-                    edge.Visible = False
-                    panelVideo.Controls.Add(edge)
-                Next
-            End If
+            MakeCropEdges()
             Dim r As Rectangle = CropToPanel()
             Dim show As Boolean = _showCrop AndAlso r.Width > 0 AndAlso r.Height > 0
             If show Then

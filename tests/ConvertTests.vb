@@ -116,7 +116,8 @@ Public Class ConvertTests
     Public Sub TwoClipsConvertToTrialLengthAndMergeIntoOneFile()
         Dim t As ctl_VideoConvert = Tab()
         Try
-            t.Add({Clip("a.mp4", 10, "320x240"), Clip("b.mkv", 5, "160x120")})
+            ' The second part also has another frame rate.
+            t.Add({Clip("a.mp4", 10, "320x240"), Clip("b.mkv", 5, "160x120:r=30")})
             Assert.Equal(2, Items(t).Count)
             ' One row is selected at a time.
             Items(t)(1).Selected = True
@@ -134,7 +135,7 @@ Public Class ConvertTests
             Assert.InRange(Duration(b.OutputFullName), 1.3, 1.7)
             Assert.Contains("exit code 0", a.Log.ToString)
 
-            ' Parts of different frame sizes become one file of the summed length, in the first's frame.
+            ' Parts of different frame sizes and rates become one file of the summed length, in the first's frame.
             Dim merged As String = Path.Combine(dir, "out", "a_merged.mp4")
             Assert.True(File.Exists(merged), b.Log.ToString & a.Log.ToString)
             Assert.InRange(Duration(merged), 4.3, 4.8)

@@ -252,11 +252,11 @@ Namespace Converter
         ''' <summary>
         ''' The parts are joined by the concat filter and encoded once more with the preset, so
         ''' parts of different frame sizes or formats give one file: each picture is fitted into
-        ''' the first part's frame, a part without sound gets silence.
+        ''' the first part's frame and frame rate, a part without sound gets silence.
         ''' </summary>
         Private Function BuildMergeArguments(ByVal files As List(Of String), ByVal output As String) As String
             Dim args As New StringBuilder("-hide_banner -nostdin -y")
-            Dim width As Integer = 0, height As Integer = 0
+            Dim width As Integer = 0, height As Integer = 0, fps As Double = 0
             Dim hasVideo As New List(Of Boolean), hasAudio As New List(Of Boolean)
             For Each f As String In files
                 Dim mi As New MediaInfoWrapper.MediaInfo(f)
@@ -265,19 +265,22 @@ Namespace Converter
                 If width = 0 AndAlso mi.VideoCount > 0 Then
                     width = CInt(Val(mi.Video(0).Width))
                     height = CInt(Val(mi.Video(0).Height))
+                    fps = Val(mi.Video(0).FrameRate)
                 End If
                 args.Append(" -i " & Mplayer.Quote(f))
             Next
             Dim video As Boolean = hasVideo.Contains(True) AndAlso width > 0 AndAlso height > 0
             Dim audio As Boolean = hasAudio.Contains(True)
             Dim graph As New StringBuilder, inputs As New StringBuilder
+            ' Every picture takes the first part's frame rate; concat gives a file that never ends otherwise.
+            Dim rate As String = If(fps > 0, fps, 25).ToString("0.###", CultureInfo.InvariantCulture)
             For i As Integer = 0 To files.Count - 1
                 Dim d As String = _mergeInfo.Duration(_mergeInfo.FullName.IndexOf(files(i))).ToString("0.###", CultureInfo.InvariantCulture)
                 If video Then
                     If hasVideo(i) Then
-                        graph.AppendFormat("[{0}:v:0]scale={1}:{2}:force_original_aspect_ratio=decrease,pad={1}:{2}:(ow-iw)/2:(oh-ih)/2,setsar=1,format=yuv420p[v{0}];", i, width, height)
+                        graph.AppendFormat("[{0}:v:0]scale={1}:{2}:force_original_aspect_ratio=decrease,pad={1}:{2}:(ow-iw)/2:(oh-ih)/2,setsar=1,format=yuv420p,fps={3}[v{0}];", i, width, height, rate)
                     Else
-                        graph.AppendFormat("color=black:s={1}x{2}:d={3},setsar=1,format=yuv420p[v{0}];", i, width, height, d)
+                        graph.AppendFormat("color=black:s={1}x{2}:d={3},setsar=1,format=yuv420p,fps={4}[v{0}];", i, width, height, d, rate)
                     End If
                     inputs.AppendFormat("[v{0}]", i)
                 End If
