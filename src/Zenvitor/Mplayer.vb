@@ -31,11 +31,6 @@ Namespace Zenvitor
         Private _embedded As Boolean = True
         Private _status As MediaStatus = MediaStatus.Stopped
         Private _position As Double = 0
-        ''' <summary>
-        ''' An absolute seek asked before the player reports "Starting playback", which it would
-        ''' drop; OnOutput sends it then. -2 before that with none asked, -1 once playback started.
-        ''' </summary>
-        Private _pendingSeek As Integer = -1
         Private ReadOnly _lock As New Object
 
         ''' <summary>
@@ -164,7 +159,6 @@ Namespace Zenvitor
                 p.BeginOutputReadLine()
                 p.BeginErrorReadLine()
                 _position = 0
-                _pendingSeek = -2
                 _process = p
                 _status = MediaStatus.Playing
             Catch ex As Exception
@@ -212,14 +206,7 @@ Namespace Zenvitor
         Public Sub SetSeek(ByVal value As Integer, ByVal max As Integer, ByVal absolute As Boolean)
             If HasExited Then Exit Sub
             If absolute OrElse max <= 0 Then
-                SyncLock Me
-                    If _pendingSeek <> -1 Then
-                        _pendingSeek = value
-                        _position = value
-                    ElseIf SendCommand(String.Format("seek {0} 2", value)) Then
-                        _position = value
-                    End If
-                End SyncLock
+                If SendCommand(String.Format("seek {0} 2", value)) Then _position = value
             Else
                 SendCommand(String.Format(CultureInfo.InvariantCulture, "seek {0} 1", value * 100.0 / max))
             End If
@@ -283,12 +270,6 @@ Namespace Zenvitor
         Private Sub OnOutput(ByVal sender As Object, ByVal e As DataReceivedEventArgs)
             Try
                 If e.Data Is Nothing Then Exit Sub
-                If e.Data.StartsWith("Starting playback") Then
-                    SyncLock Me
-                        If _pendingSeek >= 0 Then SendCommand(String.Format("seek {0} 2", _pendingSeek))
-                        _pendingSeek = -1
-                    End SyncLock
-                End If
                 If e.Data.StartsWith("ANS_TIME_POSITION=") Then
                     Dim v As Double
                     If Double.TryParse(e.Data.Substring(18), NumberStyles.Float, CultureInfo.InvariantCulture, v) Then _position = v
