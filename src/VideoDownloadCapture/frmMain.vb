@@ -669,8 +669,9 @@ Public Class frmMain
         ' uncovered.
         Me.MaximizedBounds = My.Computer.Screen.WorkingArea
         Config.Read()
-        ' The window comes back as ExitApplication and change_window_state left it.
-        If Config.LocationFrmMain <> Point.Empty Then
+        ' The window comes back as ExitApplication and change_window_state left it (not where
+        ' Windows parks a minimized window, off the screen).
+        If Config.LocationFrmMain <> Point.Empty AndAlso SystemInformation.VirtualScreen.Contains(Config.LocationFrmMain) Then
             Me.StartPosition = FormStartPosition.Manual
             Me.Bounds = New Rectangle(Config.LocationFrmMain, Config.SizeFrmMain)
         End If
