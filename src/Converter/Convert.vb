@@ -208,7 +208,9 @@ Namespace Converter
             Dim style As New List(Of String)
             If s.FontName <> "" Then style.Add("FontName=" & s.FontName)
             If s.Size > 0 Then style.Add("Fontsize=" & CInt(Math.Round(s.Size * 5)))
-            If s.Pos >= 0 AndAlso s.Pos < 100 Then style.Add("MarginV=" & (100 - s.Pos) * 2)
+            ' Pos is where the player puts the subtitle, in % of the height from the top; libass
+            ' lays SRT out on 288 lines (its PlayResY), so the margin below is that share of 288.
+            If s.Pos >= 0 AndAlso s.Pos < 100 Then style.Add("MarginV=" & CInt((100 - s.Pos) * 2.88))
             If style.Count > 0 Then options.Add("force_style=" & OptionValue(String.Join(",", style.ToArray)))
             If s.FontPath <> "" AndAlso File.Exists(s.FontPath) Then options.Add("fontsdir=" & OptionValue(UnixPath(Path.GetDirectoryName(s.FontPath))))
             Dim f As String = "subtitles=" & GraphText(String.Join(":", options.ToArray))
