@@ -33,11 +33,11 @@ Public Class ConvertTests
         GetType(Windows.Forms.Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
     End Sub
 
-    ''' <summary>Runs action on the first shown form of type T, while a modal loop waits.</summary>
+    ''' <summary>Runs action on the first shown form of exactly type T, while a modal loop waits.</summary>
     Private Shared Sub OnDialog(Of T As Windows.Forms.Form)(ByVal action As Action(Of T))
         Dim timer As New Windows.Forms.Timer With {.Interval = 200}
         AddHandler timer.Tick, Sub()
-                                   Dim f As T = Windows.Forms.Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
+                                   Dim f As T = Windows.Forms.Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible AndAlso x.GetType Is GetType(T))
                                    If f Is Nothing Then Exit Sub
                                    timer.Stop()
                                    action(f)
@@ -209,24 +209,19 @@ Public Class ConvertTests
     Public Sub RemoveAsksAndItsDontShowBoxTurnsTheQuestionOff()
         Dim t As ctl_VideoConvert = Tab()
         t.Add({Clip("r1.mp4", 2, "160x120"), Clip("r2.mp4", 2, "160x120")})
-        Dim answer As New Windows.Forms.Timer With {.Interval = 200}
-        AddHandler answer.Tick, Sub()
-                                    Dim box As Windows.Forms.Form = Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).FirstOrDefault(Function(f) f.GetType Is GetType(Windows.Forms.Form) AndAlso f.Visible)
-                                    If box Is Nothing Then Exit Sub
-                                    answer.Stop()
-                                    Dim dontShow As Windows.Forms.CheckBox = box.Controls.OfType(Of Windows.Forms.CheckBox).Single
-                                    If dontShow.Visible Then dontShow.Checked = True
-                                    box.DialogResult = Windows.Forms.DialogResult.Yes
-                                End Sub
         Try
             Config.ConvertDeleteConfirm = True
             Items(t)(1).Selected = True
-            answer.Start()
+            ' The program's message box is a plain Form.
+            OnDialog(Of Windows.Forms.Form)(Sub(box)
+                                                Dim dontShow As Windows.Forms.CheckBox = box.Controls.OfType(Of Windows.Forms.CheckBox).Single
+                                                If dontShow.Visible Then dontShow.Checked = True
+                                                box.DialogResult = Windows.Forms.DialogResult.Yes
+                                            End Sub)
             Click(t.btnRemove)
             Assert.Equal({"r1.mp4"}, Items(t).Select(Function(i) Path.GetFileName(i.InputFullName)).ToArray)
             Assert.False(Config.ConvertDeleteConfirm)
         Finally
-            answer.Dispose()
             Config.ConvertDeleteConfirm = True
         End Try
     End Sub
