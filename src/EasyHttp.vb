@@ -35,9 +35,9 @@ Public Class EasyHttp
 
         End With
 
-        ' A body is written only for a POST with non-empty data and no ContentType passed in.
-        If (Method = HTTPMethod.HTTP_POST AndAlso PostData <> "" AndAlso ContentType = "") Then
-            ContentType = "application/x-www-form-urlencoded"
+        ' A body is written only for a POST with non-empty data. Form encoding is used when no ContentType is passed in.
+        If (Method = HTTPMethod.HTTP_POST AndAlso PostData <> "") Then
+            If ContentType = "" Then ContentType = "application/x-www-form-urlencoded"
 
             ' ASCII encoding turns any character above 127 into "?", so PostData must already be
             ' URL-encoded.
@@ -70,6 +70,7 @@ Public Class EasyHttp
             sResponse = Stream.ReadToEnd()
         Catch ex As WebException
             ' Only WebException is caught here. Any other exception reaches the caller.
+            If ex.Response IsNot Nothing Then ex.Response.Close()
             Return "Exception:" & ex.Message
         Finally
             If Stream IsNot Nothing Then Stream.Close()
@@ -100,6 +101,7 @@ Public Class EasyHttp
 
             Return WebResponse
         Catch ex As WebException
+            If ex.Response IsNot Nothing Then ex.Response.Close()
             Return Nothing
         End Try
     End Function
