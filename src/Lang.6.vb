@@ -41,12 +41,12 @@ Friend Partial Class Lang
         Dim width As Integer = Math.Max(item1.Width, item2.Width)
         If item3 IsNot Nothing Then
             width = Math.Max(width, item3.Width)
-            If item4 IsNot Nothing Then
-                width = Math.Max(width, item4.Width)
-                If item5 IsNot Nothing Then
-                    width = Math.Max(width, item5.Width)
-                End If
-            End If
+        End If
+        If item4 IsNot Nothing Then
+            width = Math.Max(width, item4.Width)
+        End If
+        If item5 IsNot Nothing Then
+            width = Math.Max(width, item5.Width)
         End If
 
         item1.Width = width
