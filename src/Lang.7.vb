@@ -655,10 +655,14 @@ Partial Class Lang
             ' been set.
             RaiseEvent onLanguageChanged()
         Catch ex As Exception
-            ' Only Config.Language is reset here. The shared text fields keep whatever mix of old
-            ' and new values they held when the error occurred, and onLanguageChanged is not
-            ' raised.
+            ' The saved language is reset and English is loaded in full so the shared text fields
+            ' do not keep a mix of old and new values. If English itself fails, nothing more is
+            ' tried.
             Config.Language = "English"
+            Config.AppLanguage = "English"
+            If Lang <> "English" Then
+                ChangeLanguage("English")
+            End If
         End Try
     End Sub
 End Class

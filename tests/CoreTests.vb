@@ -66,7 +66,7 @@ Public Class CoreTests
 
             Config.Language = "Klingon"
             Lang.ChangeLanguage("Klingon")
-            Assert.Equal(1, raised)
+            Assert.Equal(2, raised)
             Assert.Equal("English", Config.Language)
             Assert.Equal("Finished", Lang.commFinished)
         Finally
