@@ -90,7 +90,11 @@ Public Class SearchItem
     Private Sub LoadPic()
         Try
             _image = GetImageFromUrl(_image_url)
-            picImage.Image = _image
+            If picImage.InvokeRequired Then
+                picImage.BeginInvoke(New Action(Sub() picImage.Image = _image))
+            Else
+                picImage.Image = _image
+            End If
         Catch ex As Exception
             ' A failed download is only logged; the designer placeholder stays shown.
             Tools.log(ex.ToString, True)
