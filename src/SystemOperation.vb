@@ -36,6 +36,9 @@ Public Class SystemOperation
     End Function
     Private Declare Auto Function AdjustTokenPrivileges Lib "advapi32.dll" Alias "AdjustTokenPrivileges" (ByVal htok As IntPtr, ByVal disall As Boolean, ByRef newst As TokPriv1Luid, ByVal len As Integer, ByVal prev As IntPtr, ByVal relen As IntPtr) As Boolean
     Private Declare Auto Function ExitWindowsEx Lib "user32.dll" (ByVal flg As Integer, ByVal rea As Integer) As Boolean
+    <DllImport("kernel32.dll", EntryPoint:="CloseHandle", SetLastError:=True)>
+    Private Shared Function CloseHandle(ByVal h As IntPtr) As Boolean
+    End Function
 
 
     ''' <summary>
@@ -62,6 +65,7 @@ Public Class SystemOperation
         ' Without EWX_FORCE, running programs may hold off the shutdown. The call starts it and
         ' returns without waiting.
         retVal = ExitWindowsEx(EWX_SHUTDOWN, 0)
+        CloseHandle(htok)
     End Sub
 
     ''' <summary>
@@ -78,5 +82,6 @@ Public Class SystemOperation
         retVal = LookupPrivilegeValue(Nothing, SE_SHUTDOWN_NAME, tkp.Luid)
         retVal = AdjustTokenPrivileges(htok, False, tkp, 0, IntPtr.Zero, IntPtr.Zero)
         retVal = ExitWindowsEx(EWX_REBOOT, 0)
+        CloseHandle(htok)
     End Sub
 End Class
