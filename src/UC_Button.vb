@@ -132,8 +132,9 @@ Partial Public Class UC_Button
         ' The whole source image is stretched to fill the control.
         g.DrawImage(bgImage, New Rectangle(0, 0, Me.Width, Me.Height), New Rectangle(0, 0, bgImage.Width, bgImage.Height), GraphicsUnit.Pixel)
 
-        Dim p As New Pen(bgColor, 2)
-        g.DrawRectangle(p, New Rectangle(0, 0, Me.Width, Me.Height))
+        Using p As New Pen(bgColor, 2)
+            g.DrawRectangle(p, New Rectangle(0, 0, Me.Width, Me.Height))
+        End Using
     End Sub
 
     Private Enum mouseStatus
