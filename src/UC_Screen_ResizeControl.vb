@@ -444,6 +444,7 @@ Public Class UC_Screen_ResizeControl
                     y = 0
                     .Height -= (.Top - iyB)
                 End If
+                If .Width - x < .MinimumSize.Width Then x = .Width - .MinimumSize.Width
                 .Left += x
                 .Width -= x
                 .Height += y
