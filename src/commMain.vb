@@ -18,10 +18,11 @@ Public Class commMain
         With e.Graphics
             .SmoothingMode = Drawing2D.SmoothingMode.HighQuality
             .Clear(colorBack)
-            Dim pen As New Pen(colorBorder, 1)
-            ' DrawRectangle spans width plus one pixel, so subtracting the pen width keeps the
-            ' right and bottom edges visible; at 385 wide it draws x 0 to 384.
-            .DrawRectangle(pen, New Rectangle(0, 0, CInt(CSng(Me.Width - pen.Width)), CInt(CSng(Me.Height - pen.Width))))
+            Using pen As New Pen(colorBorder, 1)
+                ' DrawRectangle spans width plus one pixel, so subtracting the pen width keeps the
+                ' right and bottom edges visible; at 385 wide it draws x 0 to 384.
+                .DrawRectangle(pen, New Rectangle(0, 0, CInt(CSng(Me.Width - pen.Width)), CInt(CSng(Me.Height - pen.Width))))
+            End Using
         End With
     End Sub
 End Class
