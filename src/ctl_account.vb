@@ -58,9 +58,9 @@ Public Class ctl_account
             txtViewPass.Visible = _ShowViewPassword
             llShowViewPass.Visible = _ShowViewPassword
             If _ShowViewPassword Then
-                Me.Height = 65
-            Else
                 Me.Height = 90
+            Else
+                Me.Height = 65
             End If
         End Set
     End Property
