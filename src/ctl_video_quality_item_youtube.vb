@@ -59,6 +59,7 @@ Public Class ctl_video_quality_item_youtube
                 .AutoEllipsis = True
                 Dim g As Graphics = CreateGraphics()
                 Dim textSize As SizeF = g.MeasureString(.Name, Me.Font)
+                g.Dispose()
                 .Anchor = AnchorStyles.Right
                 ' Centres the button vertically. A Height of 33 and a button Height of 17 give a
                 ' Top of 8.
@@ -91,6 +92,7 @@ Public Class ctl_video_quality_item_youtube
             Dim item As Control = Controls(i)
             If item.Name.Contains("RadioButton") Then
                 Controls.Remove(item)
+                item.Dispose()
             End If
         Next
 
@@ -107,6 +109,7 @@ Public Class ctl_video_quality_item_youtube
             Case YouTubeVideoFormat._3D
                 addCheckBox(videoResolution3D)
             Case YouTubeVideoFormat._4K
+                addCheckBox(videoResolution4K)
         End Select
         lblFormatDesc.Top = (Height - lblFormatDesc.Height) / 2
         ResumeLayout()
@@ -148,6 +151,7 @@ Public Class ctl_video_quality_item_youtube
                 For Each item As Control In Controls
                     If item.Name.Contains("RadioButton") Then
                         getCheckboxByID(0).Checked = True
+                        _VideoResolution = getCheckboxByID(0).Text
                         Exit For
                     End If
                 Next

@@ -78,6 +78,7 @@ Public Class DownloadTests
     <Fact>
     Public Sub ChosenFormatAndDontAskAgainAreKeptAndShownAgain()
         Dim savedFormat As GarvoVia.VimeoVideoFormat = Config.VimeoVideoFormat, savedConfirm As Boolean = Config.VideoFormatConfirm
+        Dim savedHD As String = Config.YouTubeHDResolution
         Dim seen As New List(Of String)
         Dim answer As New Windows.Forms.Timer With {.Interval = 200}
         AddHandler answer.Tick, Sub()
@@ -94,6 +95,8 @@ Public Class DownloadTests
                                 End Sub
         Try
             Config.VideoFormatConfirm = True
+            ' A saved resolution that no button offers falls back to the first one.
+            Config.YouTubeHDResolution = "2160P"
             tab.txtUrl.Text = "http://vimeo.com/12345"
             For Each i As Integer In {1, 2}
                 answer.Start()
@@ -101,12 +104,14 @@ Public Class DownloadTests
             Next
             Assert.NotEqual(savedFormat, Config.VimeoVideoFormat)
             Assert.False(Config.VideoFormatConfirm)
+            Assert.Equal("1080P", Config.YouTubeHDResolution)
             Assert.Equal({"tabVimeo False " & savedFormat.ToString, "tabVimeo True " & Config.VimeoVideoFormat.ToString}, seen.ToArray)
         Finally
             answer.Dispose()
             tab.txtUrl.Text = ""
             Config.VimeoVideoFormat = savedFormat
             Config.VideoFormatConfirm = savedConfirm
+            Config.YouTubeHDResolution = savedHD
         End Try
     End Sub
 
