@@ -543,6 +543,7 @@ Partial Class frmEditVideo
         'nudLeftMargin
         '
         Me.nudLeftMargin.Location = New System.Drawing.Point(274, 54)
+        Me.nudLeftMargin.Maximum = New Decimal(New Integer() {10000, 0, 0, 0})
         Me.nudLeftMargin.Name = "nudLeftMargin"
         Me.nudLeftMargin.Size = New System.Drawing.Size(58, 21)
         Me.nudLeftMargin.TabIndex = 11
