@@ -295,8 +295,9 @@ Partial Public Class frmEditVideo
         Try
 
             Dim xmlDoc As New XmlDocument
-            Dim stream As System.IO.Stream = Tools.GetResource("ANSI-Code-Page.xml")
-            xmlDoc.Load(stream)
+            Using stream As System.IO.Stream = Tools.GetResource("ANSI-Code-Page.xml")
+                xmlDoc.Load(stream)
+            End Using
 
             Dim Nodes As XmlNodeList = xmlDoc.SelectNodes("/root/item")
             cbCodePage.BeginUpdate()
@@ -359,20 +360,21 @@ Partial Public Class frmEditVideo
 
     Private Sub btnBrowseSubtitle_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnBrowseSubtitle.Click
         Try
-            Dim ofd As New OpenFileDialog()
-            With ofd
-                .Multiselect = False
-                .Filter = (Lang.commSupportedSubtitleFiles & "(*.srt,*.ass)|*.srt;*.ass")
-                If .ShowDialog() = DialogResult.OK Then
-                    Dim filename As String = .FileName
-                    If Not li Is Nothing Then
-                        _subtitle.SubtitleFile = filename
-                        _subtitle.UseSubtitleID = False
+            Using ofd As New OpenFileDialog()
+                With ofd
+                    .Multiselect = False
+                    .Filter = (Lang.commSupportedSubtitleFiles & "(*.srt,*.ass)|*.srt;*.ass")
+                    If .ShowDialog() = DialogResult.OK Then
+                        Dim filename As String = .FileName
+                        If Not li Is Nothing Then
+                            _subtitle.SubtitleFile = filename
+                            _subtitle.UseSubtitleID = False
+                        End If
+                        txtSubtitlePath.Text = filename
+                        RestartPlay()
                     End If
-                    txtSubtitlePath.Text = filename
-                    RestartPlay()
-                End If
-            End With
+                End With
+            End Using
         Catch ex As Exception
             Tools.log(ex.ToString, True)
         End Try
