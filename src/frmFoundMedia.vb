@@ -13,10 +13,10 @@ Public Class frmFoundMedia
         ' A null or failing url is only logged, so the form still opens with an empty text box.
         Try
 
-            ' The prefix check is case-sensitive and runs before lowercasing; the whole command,
-            ' URL included, ends up lowercase.
+            ' The prefix check is case-sensitive; the URL keeps its original
+            ' case.
             If url.StartsWith("rtmpdump") Then
-                url = url.ToLower.Trim
+                url = url.Trim
                 url = url.Replace("rtmpdump -r", "").Trim
             End If
 
@@ -64,7 +64,7 @@ Public Class frmFoundMedia
         Try
             TimerCloseMe.Enabled = False
 
-            For i As Double = (sh - Me.Height) To sh Step 0.0001
+            For i As Double = (sh - Me.Height) To sh Step 10
                 Me.Top = CInt(i)
             Next
 
