@@ -376,8 +376,8 @@ Partial Public Class frmOptions
                     With asr
                         .InitRecordingSystem()
                         .DisplayVUMeter.Create(IntPtr.Zero)
-                        m_hWndVuMeterLeft = CreateVuMeter(labelVuMeterLeft)
-                        m_hWndVuMeterRight = CreateVuMeter(labelVuMeterRight)
+                        If m_hWndVuMeterLeft = IntPtr.Zero Then m_hWndVuMeterLeft = CreateVuMeter(labelVuMeterLeft)
+                        If m_hWndVuMeterRight = IntPtr.Zero Then m_hWndVuMeterRight = CreateVuMeter(labelVuMeterRight)
                         .DisplayVUMeter.Show(True)
                         .SetRecordingMode(AudioSoundRecorder.enumRecordingModes.CONTINUOUS_RECORDING)
                         .EncodeFormatForRecording = AudioSoundRecorder.enumEncodingFormats.efPCM
