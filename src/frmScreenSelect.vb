@@ -123,8 +123,9 @@ Public Class frmScreenSelect
     Private Sub frmScreenSelect_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
         If canSelection Then
             now_point = e.Location
-            ' Only the size follows the mouse, and the location stays at start_point. Dragging
-            ' left or up therefore grows the box right or down from where the press started.
+            ' The box spans from start_point to the mouse. Dragging left or up moves its
+            ' location so that it covers the area that was dragged.
+            rect.Location = New Point(Math.Min(now_point.X, start_point.X), Math.Min(now_point.Y, start_point.Y))
             rect.Size = New Size(Math.Abs(now_point.X - start_point.X), Math.Abs(now_point.Y - start_point.Y))
         End If
     End Sub
