@@ -122,7 +122,7 @@ Public Class frmVideoChannel
                     lblStatus.Height = 55
 
                     If _closing Then
-                        Me.Close()
+                        Me.BeginInvoke(New System.Windows.Forms.MethodInvoker(AddressOf Me.Close))
                     End If
                 End If
             Else
@@ -241,9 +241,11 @@ Public Class frmVideoChannel
                     Next
 
                     If Not items Is Nothing Then
-                        lv.BeginUpdate()
-                        lv.Items.AddRange(items)
-                        lv.EndUpdate()
+                        Me.Invoke(New System.Windows.Forms.MethodInvoker(Sub()
+                                                                            lv.BeginUpdate()
+                                                                            lv.Items.AddRange(items)
+                                                                            lv.EndUpdate()
+                                                                        End Sub))
                     End If
 
                     showSelectedVideosCount()
@@ -266,7 +268,7 @@ Public Class frmVideoChannel
                     _isGetting = False
                     stopGetting()
 
-                    If ret.ErrorMessage.Trim <> "" Then
+                    If Not ret Is Nothing AndAlso Not ret.ErrorMessage Is Nothing AndAlso ret.ErrorMessage.Trim <> "" Then
                         ' The message box is shown through Invoke so it runs on the UI thread, not
                         ' the worker.
                         Me.Invoke(Me.DoSomething, "show_error_message_box", ret.ErrorMessage)
@@ -297,13 +299,14 @@ Public Class frmVideoChannel
 
     Private Sub windowFormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Try
-            ' A close during a fetch is cancelled and retried later. stopGetting runs before
-            ' _closing is set, so its status update shows "Canceling" and does not close. Close
+            ' A close during a fetch is cancelled and retried later. _closing is set before the
+            ' check, so a fetch that ends meanwhile still closes the form; while the fetch runs,
+            ' the status update from stopGetting shows "Canceling" and does not close. Close
             ' happens when the worker reaches stopGetting again with _isGetting False.
+            _closing = True
             If _isGetting Then
                 btnCancel.Enabled = False
                 stopGetting()
-                _closing = True
                 e.Cancel = True
             End If
         Catch ex As Exception
@@ -398,6 +401,8 @@ Public Class frmVideoChannel
 
             My.Computer.Clipboard.SetText(sb.ToString())
         Catch ex As Exception
+            Tools.log(ex.ToString, True)
+            Tools.MsgBox.Show(ex.Message, MsgboxType.Critical, False)
         End Try
     End Sub
 
