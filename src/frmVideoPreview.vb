@@ -170,7 +170,8 @@ Public Class frmVideoPreview
                     Me.wb.Navigate(HtmlFile)
             End Select
         Catch ex As Exception
-
+            Tools.log(ex.ToString, True)
+            Tools.MsgBox.Show(ex.Message, MsgboxType.Critical, False)
         End Try
     End Sub
 
