@@ -67,11 +67,11 @@ Public Class commform
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
         MyBase.OnPaint(e)
         Dim g As Graphics = e.Graphics
-        Using bar As New SolidBrush(Color.FromArgb(237, 246, 250)), border As New Pen(Color.FromArgb(140, 190, 210)), fore As New Pen(ForeColor, 2)
+        Using bar As New SolidBrush(Color.FromArgb(237, 246, 250)), border As New Pen(Color.FromArgb(140, 190, 210)), fore As New Pen(ForeColor, 2), bold As New Font(Font, FontStyle.Bold)
             g.FillRectangle(bar, 0, 0, Width, TitleHeight)
             g.DrawLine(border, 0, TitleHeight, Width, TitleHeight)
             g.DrawRectangle(border, 0, 0, Width - 1, Height - 1)
-            TextRenderer.DrawText(g, _title, New Font(Font, FontStyle.Bold), New Rectangle(10, 0, Width - 100, TitleHeight), ForeColor, TextFormatFlags.VerticalCenter Or TextFormatFlags.EndEllipsis)
+            TextRenderer.DrawText(g, _title, bold, New Rectangle(10, 0, Width - 100, TitleHeight), ForeColor, TextFormatFlags.VerticalCenter Or TextFormatFlags.EndEllipsis)
             If CanClose Then
                 Dim r As Rectangle = CloseRect
                 r.Inflate(-6, -6)

@@ -1222,7 +1222,9 @@ Public Class frmMain
         ' borders, from 14 to 886 at the designer size.
         Dim f As New Point(pBorderLeft.Right, PanelTop_Main.Bottom)
         Dim t As New Point(pBorderRight.Left, PanelTop_Main.Bottom)
-        e.Graphics.DrawLine(New Pen(Color.FromArgb(126, 126, 126), 1), f, t)
+        Using p As New Pen(Color.FromArgb(126, 126, 126), 1)
+            e.Graphics.DrawLine(p, f, t)
+        End Using
     End Sub
 
     Private Delegate Sub delegateDoSomething(ByVal ActionType As String, ByVal Args As Object)

@@ -296,6 +296,7 @@ Partial Public Class selectRecordRegion
             Dim tips As String = Lang.recordHowtoTips.Replace("[#NewLine#]", vbCrLf)
             Dim font2 As Font = New Font(Me.Font.FontFamily, 10, FontStyle.Regular, GraphicsUnit.Point)
             g.DrawString(tips, font2, Brushes.White, 10, 10)
+            font2.Dispose()
             If SelectedImageRect.Width = 0 OrElse SelectedImageRect.Height = 0 Then
                 If _selectedWindowRect.Width > 0 AndAlso _selectedWindowRect.Height > 0 Then
                     Dim rect As Rectangle = _selectedWindowRect
@@ -942,6 +943,7 @@ Partial Public Class selectRecordRegion
             End If
             Dim baseImg As New Bitmap(_baseImage)
             Dim clr As Color = baseImg.GetPixel(x_1, y_1)
+            baseImg.Dispose()
             Dim sizeInfo As String = String.Format("Size: ({0} x {1})", selectRect.Width, selectRect.Height)
             Dim colorInfo As String = String.Format("RGB: ({0},{1},{2})", clr.R, clr.G, clr.B)
             g.DrawString(sizeInfo, Me.Font, magnifyBrush, imageMagnifyX + 2, rectTarget.Bottom + 4)
@@ -951,6 +953,8 @@ Partial Public Class selectRecordRegion
             g.DrawRectangle(magnifyPen, rectTarget)
             Dim rectFill As New Rectangle(imageMagnifyX + 1, rectTarget.Bottom, rectTarget.Width, rect1.Height - rectTarget.Height - 2)
             g.DrawRectangle(magnifyPen, rectFill)
+            magnifyPen.Dispose()
+            magnifyBrush.Dispose()
         Catch ex As Exception
             Tools.log(ex.ToString, catherException:=True)
         End Try
