@@ -109,6 +109,7 @@ Public Class Downloader
                 answer.Close()
                 Return
             End If
+            If answer IsNot Nothing Then answer.Close()
             Throw
         End Try
 
