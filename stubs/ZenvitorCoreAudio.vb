@@ -8,7 +8,7 @@ Namespace ZenvitorCoreAudio.ZenvitorCoreAudio
     Public Enum DeviceType
         PhysicalDevice = 0
         ''' <summary>
-        ''' frmOptions.4 tests recording devices against the number 4 itself.
+        ''' frmOptions.RecordingAndHotkeys tests recording devices against the number 4 itself.
         ''' </summary>
         VirtualDevice = 4
     End Enum

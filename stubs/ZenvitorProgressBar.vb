@@ -165,8 +165,8 @@ Namespace ZenvitorProgressBar
     End Class
 End Namespace
 
-' The older name of the same library. src/ctl_VideoDownload.3.vb still imports this namespace and
-' hands the bar it makes to ctl_download_item.ProgressBar, which is a
+' The older name of the same library. src/ctl_VideoDownload.DownloadList.vb still imports this
+' namespace and hands the bar it makes to ctl_download_item.ProgressBar, which is a
 ' ZenvitorProgressBar.SmartProgressBar, so the bar here is that control under the old names.
 Namespace ApowersoftProgressBar
     Public Enum TProgressBarBorderStyle
