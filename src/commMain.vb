@@ -21,7 +21,7 @@ Public Class commMain
             Using pen As New Pen(colorBorder, 1)
                 ' DrawRectangle spans width plus one pixel, so subtracting the pen width keeps the
                 ' right and bottom edges visible; at 385 wide it draws x 0 to 384.
-                .DrawRectangle(pen, New Rectangle(0, 0, CInt(CSng(Me.Width - pen.Width)), CInt(CSng(Me.Height - pen.Width))))
+                .DrawRectangle(pen, New Rectangle(0, 0, CInt(Me.Width - pen.Width), CInt(Me.Height - pen.Width)))
             End Using
         End With
     End Sub

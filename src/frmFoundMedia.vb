@@ -64,8 +64,8 @@ Public Class frmFoundMedia
         Try
             TimerCloseMe.Enabled = False
 
-            For i As Double = (sh - Me.Height) To sh Step 10
-                Me.Top = CInt(i)
+            For i As Integer = (sh - Me.Height) To sh Step 10
+                Me.Top = i
             Next
 
             Me.Close()
