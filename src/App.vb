@@ -58,8 +58,7 @@ Public Class App
 
     Public Shared ReadOnly Property Website() As String
         Get
-            Dim Url = ZenvitorCommUtilities.CommProduct.StreamingVideoRecorder.UrlHome(Config.AppLanguage)
-            Return Url
+            Return ZenvitorCommUtilities.CommProduct.StreamingVideoRecorder.UrlHome(Config.AppLanguage)
         End Get
     End Property
 

@@ -171,8 +171,7 @@ Public Class SearchItem
                         Case SearchInfo.SearchFrom.RedTube
                             ' The first run of 5 to 10 digits in the link becomes the ID, e.g.
                             ' ".../987654" gives "987654".
-                            Dim video_id As String = Tools.regGet(URL, "\d{5,10}")
-                            .VideoID = video_id
+                            .VideoID = Tools.regGet(URL, "\d{5,10}")
                             .RelatedURL = .Link
                     End Select
                 End With

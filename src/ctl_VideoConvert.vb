@@ -444,8 +444,7 @@ Public Class ctl_VideoConvert
             For Each item As ctl_convert_item In .Controls
                 If item.Selected Then
                     If Config.ConvertDeleteConfirm Then
-                        Dim Msg As String = Lang.commRemoveConfirm
-                        If Tools.MsgBox.Show(Msg, MsgboxType.Query, True) = Windows.Forms.DialogResult.Yes Then
+                        If Tools.MsgBox.Show(Lang.commRemoveConfirm, MsgboxType.Query, True) = Windows.Forms.DialogResult.Yes Then
                             _remove(item)
                             RemoveSelected = True
                             ' The dialog's checkbox turns the confirmation off for later removals.
@@ -814,8 +813,7 @@ Public Class ctl_VideoConvert
         Try
             Select Case ActionType
                 Case "show_loading_files_window"
-                    Dim FileName As String = Args.ToString
-                    frmConvert_AddingFile.FileName = FileName
+                    frmConvert_AddingFile.FileName = Args.ToString
                     TimerGetPreview.Enabled = True
                 Case "close_loading_files_window"
                     Try
@@ -825,8 +823,7 @@ Public Class ctl_VideoConvert
                     Catch ex As Exception
                     End Try
                 Case "show_error_window"
-                    Dim ErrorMessage As String = Args.ToString
-                    Tools.MsgBox.Show(ErrorMessage, MsgboxType.Critical, False)
+                    Tools.MsgBox.Show(Args.ToString, MsgboxType.Critical, False)
                 Case "show_shutdown_window_after_converting"
                     Try
                         frmMain.ActiveMe()
@@ -1383,8 +1380,7 @@ Public Class ctl_VideoConvert
             ' Every menu item is disabled first and then enabled by state. Separators are skipped
             ' by the type name check.
             For Each item In ContextMenuStrip_Convert.Items
-                Dim ItemType As Type = item.GetType
-                If ItemType.Name = "ToolStripMenuItem" Then
+                If item.GetType.Name = "ToolStripMenuItem" Then
                     CType(item, ToolStripMenuItem).Enabled = False
                 End If
             Next

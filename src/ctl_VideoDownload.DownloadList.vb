@@ -165,12 +165,10 @@ Partial Public Class ctl_VideoDownload
                                 ' audio or video child.
                                 item_video.YouTubeIsDashFormat = True
                                 If Not ytNode("audio") Is Nothing Then
-                                    Dim audio As String = ytNode("audio").InnerText.Trim()
-                                    item_video.YouTubeDashAudioFile = audio
+                                    item_video.YouTubeDashAudioFile = ytNode("audio").InnerText.Trim()
                                 End If
                                 If Not ytNode("video") Is Nothing Then
-                                    Dim video As String = ytNode("video").InnerText.Trim()
-                                    item_video.YouTubeDashVideoFile = video
+                                    item_video.YouTubeDashVideoFile = ytNode("video").InnerText.Trim()
                                 End If
                             End If
 
@@ -337,7 +335,7 @@ nextItem:
 
                             If Not isAutoSave Then
 
-                                'bug9217 - pause button and quit software at once. Setting UI by cross threads
+                                'pause button and quit software at once. Setting UI by cross threads
                                 If (.Status = DownloadStatus.Downloading) Or (.Status = DownloadStatus.Requesting) Then 'avoiding lose lefttime couont and speed.
                                     .StopDownload(True)
                                 End If

@@ -231,9 +231,7 @@ Public Class ctl_download_item : Inherits ListViewItem
                         ' At completion the size shown is taken from the file on disk, not from
                         ' the reported totals.
                         If (IO.File.Exists(FullName)) Then
-                            Dim fl As FileInfo = New FileInfo(FullName)
-                            Dim filesize As Long = fl.Length
-                            Size = FormatSizeFromByte(filesize, 2)
+                            Size = FormatSizeFromByte(New FileInfo(FullName).Length, 2)
                         End If
 
                         ' A rename that failed earlier is retried once the download completes.
@@ -459,9 +457,7 @@ Public Class ctl_download_item : Inherits ListViewItem
             ' Only a parsable absolute URI changes the Type column. Otherwise the exception is
             ' swallowed and the column keeps its text.
             If (sourceUrl <> "") Then
-                Dim uriTmp As Uri = New Uri(sourceUrl)
-                Dim domain As String = uriTmp.Host
-                Me.SubItems(pos.Type).Text = domain
+                Me.SubItems(pos.Type).Text = New Uri(sourceUrl).Host
             End If
         Catch ex As Exception
 
@@ -574,8 +570,7 @@ Public Class ctl_download_item : Inherits ListViewItem
     End Sub
 
     Friend Sub Debug(ByVal content As String)
-        Dim time As String = Now.ToString()
-        DownloadLog.Append(time + ": " + content + vbNewLine)
+        DownloadLog.Append(Now.ToString() + ": " + content + vbNewLine)
     End Sub
 
     Private Sub TimerTick(ByVal sender As Object, ByVal e As EventArgs)

@@ -551,7 +551,7 @@ Partial Public Class frmOptions
                 .Items.Add(Lang.AudioRepeater_PriorityRealtime)
             End With
             nudAudioRepeater_TotalBuffer.Value = CDec(Config.AudioRepeater_TotalBuffer)
-            cbAudioRepeater_Priority.SelectedIndex = CInt(Config.AudioRepeater_Priority)
+            cbAudioRepeater_Priority.SelectedIndex = Config.AudioRepeater_Priority
         Catch ex As Exception
             Tools.log(ex.ToString, True)
         End Try

@@ -30,9 +30,7 @@ Public Class frmScreenSelect
             Dim f1 As String = Tools.regGet(resolutions, "\d+x\d+").Trim
             If f1 <> "" Then
                 Dim resolutionSplit As String() = f1.Split("x"c)
-                Dim sizeWidth As Integer = CInt(resolutionSplit(0))
-                Dim sizeHeight As Integer = CInt(resolutionSplit(1))
-                Return New Size(sizeWidth, sizeHeight)
+                Return New Size(CInt(resolutionSplit(0)), CInt(resolutionSplit(1)))
             End If
         End If
 

@@ -312,8 +312,7 @@ Public Class frmiTunes
                     Else
                         ' The output keeps the base name in Config.ConvertPath. For example,
                         ' "/rec/show.flv" becomes "<ConvertPath>/show.mp4".
-                        Dim outputname As String = IO.Path.Combine(Config.ConvertPath, IO.Path.GetFileNameWithoutExtension(item.InputFullName) & ".mp4")
-                        item.OutputFullName = outputname
+                        item.OutputFullName = IO.Path.Combine(Config.ConvertPath, IO.Path.GetFileNameWithoutExtension(item.InputFullName) & ".mp4")
 
                         ' vc always holds the converter of the item in progress, so StopConverting
                         ' can stop it from the UI thread.

@@ -590,16 +590,16 @@ Partial Public Class selectRecordRegion
                 Dim selectRect As Rectangle = SelectedImageRect
                 Select Case grip
                     Case SizeGrip.Top
-                        pipelineRect = New Rectangle(CInt(selectRect.X + Config.sizeGripWidth \ 2), selectRect.Y - 1, selectRect.Width - Config.sizeGripWidth, 2)
+                        pipelineRect = New Rectangle(selectRect.X + Config.sizeGripWidth \ 2, selectRect.Y - 1, selectRect.Width - Config.sizeGripWidth, 2)
                         Exit Select
                     Case SizeGrip.Bottom
-                        pipelineRect = New Rectangle(CInt(selectRect.X + Config.sizeGripWidth \ 2), selectRect.Y + selectRect.Height - 1, selectRect.Width - Config.sizeGripWidth, 2)
+                        pipelineRect = New Rectangle(selectRect.X + Config.sizeGripWidth \ 2, selectRect.Y + selectRect.Height - 1, selectRect.Width - Config.sizeGripWidth, 2)
                         Exit Select
                     Case SizeGrip.Left
-                        pipelineRect = New Rectangle(selectRect.X - 1, CInt(selectRect.Y + Config.sizeGripWidth \ 2), 2, selectRect.Height - Config.sizeGripWidth)
+                        pipelineRect = New Rectangle(selectRect.X - 1, selectRect.Y + Config.sizeGripWidth \ 2, 2, selectRect.Height - Config.sizeGripWidth)
                         Exit Select
                     Case SizeGrip.Right
-                        pipelineRect = New Rectangle(selectRect.X + selectRect.Width - 1, CInt(selectRect.Y + Config.sizeGripWidth \ 2), 2, selectRect.Height - Config.sizeGripWidth)
+                        pipelineRect = New Rectangle(selectRect.X + selectRect.Width - 1, selectRect.Y + Config.sizeGripWidth \ 2, 2, selectRect.Height - Config.sizeGripWidth)
                         Exit Select
                     Case Else
                         Exit Select
@@ -871,7 +871,7 @@ Partial Public Class selectRecordRegion
 
         Try
 
-            Dim testRect As New Rectangle(CInt(selectRect.X - Config.sizeGripWidth \ 2), CInt(selectRect.Y - Config.sizeGripWidth \ 2), selectRect.Width + Config.sizeGripWidth, selectRect.Height + Config.sizeGripWidth)
+            Dim testRect As New Rectangle(selectRect.X - Config.sizeGripWidth \ 2, selectRect.Y - Config.sizeGripWidth \ 2, selectRect.Width + Config.sizeGripWidth, selectRect.Height + Config.sizeGripWidth)
             If Not testRect.Contains(_mousePointCurrent) Then
                 Return
             End If
@@ -911,8 +911,8 @@ Partial Public Class selectRecordRegion
                     gImg.SetClip(New Rectangle(0, 0, Config.MagnifySize.Width, Config.MagnifySize.Height))
                     ' Shifts the screenshot so the pixel under the cursor lands at the centre of
                     ' the small bitmap before it is magnified.
-                    Dim x As Integer = CInt(-(_mousePointCurrent.X - Config.MagnifySize.Width \ 2))
-                    Dim y As Integer = CInt(-(_mousePointCurrent.Y - Config.MagnifySize.Height \ 2))
+                    Dim x As Integer = -(_mousePointCurrent.X - Config.MagnifySize.Width \ 2)
+                    Dim y As Integer = -(_mousePointCurrent.Y - Config.MagnifySize.Height \ 2)
                     gImg.DrawImage(_baseImage, x, y)
                 End Using
                 Using magnifyImage As Bitmap = Tools.MagnifyImage(baseMagnifyImage, Config.MagnifyTimes)
