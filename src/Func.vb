@@ -10,7 +10,7 @@ Module Func
     Public OpacityStep As Double = 4.95 / 100
     Public OpacityMax As Double = 99 / 100
 
-    Public MaoHao As String = ":"
+    Public Colon As String = ":"
 
 
     Public ProfileConvert() As Converter.Profile.ProfileInfo

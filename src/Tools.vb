@@ -172,7 +172,7 @@ Public Module Tools
         Return Zenvitor.Mplayer.MediaFileType.Invalid
     End Function
 
-    Public Function GetDefaultPlaybakDevice() As String
+    Public Function GetDefaultPlaybackDevice() As String
         Return "Default"
     End Function
 
@@ -268,7 +268,7 @@ Public Module Tools
     ''' The system's sound settings: the PulseAudio volume control off Windows. Where that program
     ''' cannot be started, a message says why.
     ''' </summary>
-    Public Sub OpenSystemAudioControlPanl()
+    Public Sub OpenSystemAudioControlPanel()
         Try
             If Environment.OSVersion.Platform = PlatformID.Unix Then
                 Process.Start("pavucontrol")

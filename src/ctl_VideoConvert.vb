@@ -58,8 +58,8 @@ Public Class ctl_VideoConvert
         btnVideoEdit.Title = Lang.btnVideoEdit
         cbMergeToOneFile.Text = Lang.commMerge
 
-        lblProfile.Text = Lang.commProfile & Func.MaoHao
-        lblOutput.Text = Lang.commOutput & Func.MaoHao
+        lblProfile.Text = Lang.commProfile & Func.Colon
+        lblOutput.Text = Lang.commOutput & Func.Colon
 
         btnSetting.Title = Lang.btnSetting
         btnOpen.Title = Lang.btnOpen
@@ -1505,8 +1505,8 @@ Public Class ctl_VideoConvert
                 Dim itemCount As Integer = .Controls.Count
                 ' Every item is assumed to be as tall as the first. For example, items 60 high
                 ' with 3-pixel margins give 66 × 6 = 396, which is more than the panel's 335.
-                Dim totalHeiht As Integer = (item.Height + item.Margin.Top + item.Margin.Bottom) * itemCount
-                If totalHeiht > .Height Then
+                Dim totalHeight As Integer = (item.Height + item.Margin.Top + item.Margin.Bottom) * itemCount
+                If totalHeight > .Height Then
                     For Each i As ctl_convert_item In .Controls
                         ' When the items overflow, they are narrowed by 20 pixels so they fit
                         ' beside the vertical scroll bar. Otherwise they take the full width.

@@ -151,7 +151,7 @@ Public Class ctl_download_item : Inherits ListViewItem
     Public Property YouTubeDashAudioLength As Long = 0
     Public Property YouTubeDashVideoLength As Long = 0
     Private _YouTubeDashVidelDuration As Long = 0
-    Public Property YouTubeDashVidelDuration() As Long
+    Public Property YouTubeDashVideoDuration() As Long
         Get
             Return _YouTubeDashVidelDuration
         End Get

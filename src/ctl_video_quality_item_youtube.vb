@@ -31,7 +31,7 @@ Public Class ctl_video_quality_item_youtube
         Return Nothing
     End Function
 
-    Private Sub VideoreSolution_CheckedChanged(sender As RadioButton, e As EventArgs)
+    Private Sub VideoResolution_CheckedChanged(sender As RadioButton, e As EventArgs)
         ' Only the newly checked button updates the value. The event from the button being
         ' unchecked is skipped here.
         If sender.Checked Then
@@ -65,7 +65,7 @@ Public Class ctl_video_quality_item_youtube
                 ' Top of 8.
                 .Top = (Height - .Height) / 2
                 .Width = textSize.Width - 20
-                AddHandler .CheckedChanged, AddressOf VideoreSolution_CheckedChanged
+                AddHandler .CheckedChanged, AddressOf VideoResolution_CheckedChanged
                 AddHandler .MouseEnter, AddressOf me_MouseEnter
                 AddHandler .MouseLeave, AddressOf me_MouseLeave
                 AddHandler .Click, AddressOf me_Click
@@ -84,7 +84,7 @@ Public Class ctl_video_quality_item_youtube
         ResumeLayout()
     End Sub
 
-    Private Sub AddVieoResolutionOptions(format As YouTubeVideoFormat)
+    Private Sub AddVideoResolutionOptions(format As YouTubeVideoFormat)
         SuspendLayout()
         ' Walks backwards so that removing a control does not shift the indexes still to be
         ' visited.
@@ -194,7 +194,7 @@ Public Class ctl_video_quality_item_youtube
                 End Select
                 ' Existing buttons are removed and rebuilt on every set, even when the format is
                 ' unchanged.
-                AddVieoResolutionOptions(_VideoFormat)
+                AddVideoResolutionOptions(_VideoFormat)
             End With
         End Set
     End Property

@@ -7,20 +7,20 @@ Public Class frmAbout
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
 
-        AddHandler Me.MouseDown, AddressOf frmMain_MouseDown
+        AddHandler Me.MouseDown, AddressOf frmAbout_MouseDown
     End Sub
 
     Dim mouse_offset As Point
 
     Dim ismove As Boolean = False
-    Private Sub frmMain_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs)
+    Private Sub frmAbout_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs)
         ismove = True
         mouse_offset = e.Location
     End Sub
-    Private Sub frmMain_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles Me.MouseUp
+    Private Sub frmAbout_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles Me.MouseUp
         ismove = False
     End Sub
-    Private Sub frmMain_MouseMove(ByVal Sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
+    Private Sub frmAbout_MouseMove(ByVal Sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
         Try
             If ismove Then
                 If e.Button = System.Windows.Forms.MouseButtons.Left Or e.Button = System.Windows.Forms.MouseButtons.Right Then

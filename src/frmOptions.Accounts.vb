@@ -54,7 +54,7 @@ Partial Public Class frmOptions
 
     Private Sub llOpenSoundDialog_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llOpenSoundDialog.LinkClicked
         Try
-            OpenSystemAudioControlPanl()
+            OpenSystemAudioControlPanel()
         Catch ex As Exception
             log(ex.ToString(), True)
         End Try

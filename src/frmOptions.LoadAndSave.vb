@@ -16,7 +16,7 @@ Partial Public Class frmOptions
         Me.cbConfirmBeforeExiting.Text = Lang.optGeneralConfirmClose
         'download
         Me.GroupBoxDownload.Text = Lang.btnDownload
-        Me.lblOutputDownload.Text = Lang.commOutput & MaoHao
+        Me.lblOutputDownload.Text = Lang.commOutput & Colon
         Me.cb_DownloadAuto.Text = Lang.optDownloadAutoStart
         Me.cb_DownloadDeleteConfirm.Text = Lang.optDownloadConfirmRemove
         Me.cb_DownloadStopConfirm.Text = Lang.optDownloadConfirmStop
@@ -25,20 +25,20 @@ Partial Public Class frmOptions
         Lang.Layout(Me.lblMaximumDownloads, Me.nudMaxDownloads)
         'convert
         Me.GroupBoxConvert.Text = Lang.btnConvert
-        Me.lblOutputConvert.Text = Lang.commOutput & MaoHao
+        Me.lblOutputConvert.Text = Lang.commOutput & Colon
         Me.cb_ConvertDeleteConfirm.Text = Lang.optConvertConfirmRemove
         Me.cb_ConvertStopConfirm.Text = Lang.optConvertConfirmStop
         Me.cb_ConvertOpenFolder.Text = Lang.optConvertOpenfolder
         Me.cb_ConvertFinishedPrompt.Text = Lang.optConvertPopupPrompt
-        Me.lblCpuCoreNumber.Text = Lang.optConvertCPUCoreNumber & MaoHao
+        Me.lblCpuCoreNumber.Text = Lang.optConvertCPUCoreNumber & Colon
         'recording
         Me.GroupBoxRecording.Text = Lang.optVideoRecordTitle
         Me.cbRecordAutoStart.Text = Lang.optVideoRecordAutoStart
-        Me.lblRecordSizeKB.Text = Lang.optVideoRecordAboveSize & MaoHao
+        Me.lblRecordSizeKB.Text = Lang.optVideoRecordAboveSize & Colon
         Me.cbRecordNotice.Text = Lang.optVideoRecordShowNotice
-        Me.lblRecordDuration.Text = Lang.optVideoRecordAboveDuration & MaoHao
+        Me.lblRecordDuration.Text = Lang.optVideoRecordAboveDuration & Colon
         Me.lblOnlyForRTMP.Text = "( " & Lang.optVideoRecordOnlyForRTMP & " )"
-        Me.cbRecordExcludeFileType.Text = Lang.optVideoRecordExcludeFileType & MaoHao
+        Me.cbRecordExcludeFileType.Text = Lang.optVideoRecordExcludeFileType & Colon
         Me.lblCommaSeparated.Text = "( " & Lang.optVideoRecordCommaSeparated & " )"
         Me.cbRecordDecryptHTTPS.Text = Lang.optVideoRecordDecryptHTTPS
         'screen recording
@@ -46,20 +46,20 @@ Partial Public Class frmOptions
         Me.cbAutoGenerate.Text = Lang.optScreenRecordingAutoGeneFile
         Me.cbShowRecordingBoundary.Text = Lang.optScreenRecordingShowBoundary
         Me.gRecordingAudioSource.Text = Lang.optScreenRecordingAudioSettings
-        Me.lblMicrophone.Text = Lang.recordMicrophone & MaoHao
-        Me.lblSystemSound.Text = Lang.recordSystemSound & MaoHao
+        Me.lblMicrophone.Text = Lang.recordMicrophone & Colon
+        Me.lblSystemSound.Text = Lang.recordSystemSound & Colon
         Me.llOpenSoundDialog.Text = Lang.btnOpenSoundDialog
         Me.GroupBoxForScreen.Text = Lang.optScreenRecordingForScreen
         Me.cbMinimizeWhenRecording.Text = Lang.optScreenRecordingMinimize
         Me.cbRecordMouseCursor.Text = Lang.optScreenRecordingRecordMouseCursor
         Me.llMoreCursorSettings.Text = Lang.optMoreMouseCursorSettings
         Me.GroupBoxOutputVideoFormat.Text = Lang.optScreenRecordingOutputVideoFormat
-        Me.lblVideoCodec.Text = Lang.commCodec & MaoHao
-        Me.lblBitrate.Text = Lang.peBitrate & MaoHao
-        Me.lblFPS.Text = Lang.peFrameRate & MaoHao
+        Me.lblVideoCodec.Text = Lang.commCodec & Colon
+        Me.lblBitrate.Text = Lang.peBitrate & Colon
+        Me.lblFPS.Text = Lang.peFrameRate & Colon
         Me.GroupBoxOutputAudioFormat.Text = Lang.optScreenRecordingOutputAudioFormat
-        Me.lblAudioCodec.Text = Lang.commCodec & MaoHao
-        Me.lblFormat.Text = Lang.commFormat & MaoHao
+        Me.lblAudioCodec.Text = Lang.commCodec & Colon
+        Me.lblFormat.Text = Lang.commFormat & Colon
         Me.GroupBoxForAudio.Text = Lang.optScreenRecordingForAudio
         Me.cbSilent.Text = Lang.optScreenRecordingSkipSilent
         ' The placeholder is removed because the value is entered in nudSplit with its own unit
@@ -75,19 +75,19 @@ Partial Public Class frmOptions
         Me.TabPageHotkey.Text = Lang.commHotkeys
         Me.cbHotkeyEnable.Text = Lang.optScreenRecordingEnableHotkey
         Me.gHotkeyScreenRecording.Text = Lang.optScreenRecordingTitle
-        Me.lblBosskey.Text = Lang.commHotkeyBosskey & MaoHao
+        Me.lblBosskey.Text = Lang.commHotkeyBosskey & Colon
         Lang.Layout(Me.lblBosskey, Me.hotkeyBossCtrl, Me.lblHotkeyPlus7, Me.hotkeyBossAlt, Me.lblHotkeyPlus8, Me.cmbHotkeyBoss)
         Lang.Layout(Me.cmbHotkeyBoss, Me.llHelpBosskey)
         Me.llHelpBosskey.Text = Lang.menuHelp
-        Me.lblHotKeyStartRecording.Text = Lang.btnStart & MaoHao
-        Me.lblHotKeyStopRecording.Text = Lang.btnStop & MaoHao
-        Me.lblHotKeyPauseRecording.Text = Lang.btnPause & "/" & Lang.btnResume & MaoHao
+        Me.lblHotKeyStartRecording.Text = Lang.btnStart & Colon
+        Me.lblHotKeyStopRecording.Text = Lang.btnStop & Colon
+        Me.lblHotKeyPauseRecording.Text = Lang.btnPause & "/" & Lang.btnResume & Colon
         ' advanced options
         Me.TabPageAdvanced.Text = Lang.AudioRepeater_Advanced
         ' The group title takes the form "AudioRepeater(ForScreen)", with both parts translated.
         Me.GroupBoxAudioRepeater.Text = String.Format("{0}({1})", Lang.AudioRepeater_AudioRepeater, Lang.optScreenRecordingForScreen)
-        Me.lblAudioRepeater_TotalBuffer.Text = Lang.AudioRepeater_Buffer & MaoHao
-        Me.lblAudioRepeater_Priority.Text = Lang.AudioRepeater_Priority & MaoHao
+        Me.lblAudioRepeater_TotalBuffer.Text = Lang.AudioRepeater_Buffer & Colon
+        Me.lblAudioRepeater_Priority.Text = Lang.AudioRepeater_Priority & Colon
         ' The placeholder is turned into CR LF so the tips show on separate lines.
         Me.rtbAudioRepeater_Tips.Text = Lang.AudioRepeater_Tips.Replace("[#NewLine#]", Chr(13) & Chr(10))
         Lang.Layout(Me.lblAudioRepeater_TotalBuffer, Me.nudAudioRepeater_TotalBuffer)

@@ -332,7 +332,7 @@ Partial Public Class frmOptions
         ' and Func.ACA.
         If btnTestSystemSound.ImageIndex = 0 Then
             StopTest("deviceSound")
-            StarTest("systemSound")
+            StartTest("systemSound")
         Else
             StopTest("systemSound")
         End If
@@ -340,7 +340,7 @@ Partial Public Class frmOptions
     Private Sub btnTestDeviceSound_Click(sender As Object, e As EventArgs) Handles btnTestDeviceSound.Click
         If btnTestDeviceSound.ImageIndex = 0 Then
             StopTest("systemSound")
-            StarTest("deviceSound")
+            StartTest("deviceSound")
         Else
             StopTest("deviceSound")
         End If
@@ -348,7 +348,7 @@ Partial Public Class frmOptions
 
     '''   1. deviceSound
     '''   2. systemSound
-    Private Sub StarTest(ByVal type As String)
+    Private Sub StartTest(ByVal type As String)
         ' On XP no meters are created and asr is not started; only Func.ACA runs.
         If Tools.isXP Then
             labelVuMeterLeft.Visible = False
@@ -450,9 +450,9 @@ Partial Public Class frmOptions
         ' KeysConverter turns text such as "Ctrl+Alt+F5" into one Keys value with modifier flags.
         ' Empty or unknown text throws, and InitHotkey's Catch then leaves the remaining hotkeys
         ' unset.
-        Dim _Ket As Keys = CInt(_converter.ConvertFromString(_key))
+        Dim keyData As Keys = CInt(_converter.ConvertFromString(_key))
         Dim _id As UInteger = CUInt(Tools.getRandRange(1000, 9000))
-        Return New Hotkey(CInt(_id), _Ket)
+        Return New Hotkey(CInt(_id), keyData)
     End Function
     Private Function getHotkeyStringFromControls(ByVal cbCtrl As CheckBox, ByVal cbAlt As CheckBox, ByVal comKey As ComboBox, ByVal compareValue As String) As String
         Dim _str As String = String.Empty

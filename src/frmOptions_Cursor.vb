@@ -5,18 +5,18 @@ Imports System.Drawing
 ''' Config is written only when OK is pressed.
 ''' </summary>
 Public Class frmOptions_Cursor
-    Public Sub ChangLanguageText()
+    Public Sub ChangeLanguageText()
         Try
             Text = Lang.optMouseTitle
             Commform1.Title = Lang.optMouseTitle
             cbAnimateMouseButton.Text = Lang.optMouseAnimateMouseButtons
             cbAnimateMouseClicks.Text = Lang.optMouseAnimateMouseClicks
-            lblLeftClickAnimationColor.Text = Lang.optMouseLeftClickColor & Func.MaoHao
-            lblRightClickAnimationColor.Text = Lang.optMouseRightClickColor & Func.MaoHao
-            lblAnimationDuration.Text = Lang.optMouseAnimationDuration & Func.MaoHao
+            lblLeftClickAnimationColor.Text = Lang.optMouseLeftClickColor & Func.Colon
+            lblRightClickAnimationColor.Text = Lang.optMouseRightClickColor & Func.Colon
+            lblAnimationDuration.Text = Lang.optMouseAnimationDuration & Func.Colon
             cbMouseHotSpot.Text = Lang.optMouseShowHotSpot
-            lblMouseHotSpotColor.Text = Lang.optMouseHotSpotColor & Func.MaoHao
-            lblMouseHotSpotRadius.Text = Lang.optMouseHotSpotSize & Func.MaoHao
+            lblMouseHotSpotColor.Text = Lang.optMouseHotSpotColor & Func.Colon
+            lblMouseHotSpotRadius.Text = Lang.optMouseHotSpotSize & Func.Colon
 
             Lang.Layout(lblLeftClickAnimationColor, picLeftClickColor, Nothing, Nothing, Nothing, Nothing)
             Lang.Layout(lblRightClickAnimationColor, picRightClickColor, Nothing, Nothing, Nothing, Nothing)
@@ -48,7 +48,7 @@ Public Class frmOptions_Cursor
     Private Sub Init()
         Try
             '更新语言
-            ChangLanguageText()
+            ChangeLanguageText()
             '初始化 
             cbAnimateMouseButton.Checked = Config.Recording_Mouse_Animate_Button
             cbAnimateMouseClicks.Checked = Config.Recording_Mouse_Animate_Click

@@ -23,7 +23,7 @@ Public Class frmPresetEdit
     Private Sub frmPresetEdit_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         Try
             Me.Text = Lang.peTitle
-            lblProfile.Text = Lang.commProfile & Func.MaoHao
+            lblProfile.Text = Lang.commProfile & Func.Colon
             gbVideo.Text = Lang.commVideo
             gbAudio.Text = Lang.commAudio
             lblVideoCodec.Text = Lang.peVideoCodec

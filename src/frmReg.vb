@@ -14,15 +14,15 @@ Public Class frmReg
 
     Public Sub ChangeLanguageText()
         lblDesc.Text = Lang.regTips
-        lblTechSupport.Text = Lang.commTechnicalSupport & MaoHao
+        lblTechSupport.Text = Lang.commTechnicalSupport & Colon
         Lang.Layout(lblTechSupport, llsupportEmail, Nothing, Nothing, Nothing, Nothing)
         llChangecode.Text = Lang.btnChangeLicense
         Lang.Align2Right(lblDesc, llChangecode, Nothing, Nothing, Nothing, Nothing)
         GroupBoxUnRegistered.Text = Lang.regNote
         GroupBoxRegisteredInfo.Text = Lang.regThankYou
 
-        lblEmail.Text = Lang.regEmailAddress & MaoHao
-        lblLicense.Text = Lang.regLicenseCode & MaoHao
+        lblEmail.Text = Lang.regEmailAddress & Colon
+        lblLicense.Text = Lang.regLicenseCode & Colon
 
         btnRegister.Title = Lang.btnRegister
         btnBuyNow.Title = Lang.btnBuyNow

@@ -5,7 +5,7 @@ Public Class frmReminder_Detail
                 .Text = Lang.trialTitle
                 .Commform1.Title = Me.Text
 
-                .GroupBoxBenefits.Text = Lang.Benefits & Func.MaoHao
+                .GroupBoxBenefits.Text = Lang.Benefits & Func.Colon
 
                 .lblBenefits1.Text = Lang.Benefits1
                 .lblBenefits2.Text = Lang.Benefits2

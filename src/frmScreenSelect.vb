@@ -139,7 +139,7 @@ Public Class frmScreenSelect
         End If
     End Sub
 
-    Private Sub ShowSelectionAreaLable()
+    Private Sub ShowSelectionAreaLabel()
         Try
             Dim gap As Integer = 1
 
@@ -168,8 +168,8 @@ Public Class frmScreenSelect
                     ' Right-aligns the buttons under the box. If they would pass the screen
                     ' bottom, they move inside the box's bottom edge.
                     Dim Y1 As Int32 = rect.Top + rect.Height + gap
-                    Dim testHeidht As Int32 = Y1 + .Height
-                    If testHeidht >= My.Computer.Screen.Bounds.Height Then
+                    Dim testHeight As Int32 = Y1 + .Height
+                    If testHeight >= My.Computer.Screen.Bounds.Height Then
                         Y1 = rect.Top + rect.Height - .Height
                     End If
 
@@ -184,12 +184,12 @@ Public Class frmScreenSelect
 
     Private Sub UC_ResizeControl1_Move(sender As Object, e As System.EventArgs) Handles UC_ResizeControl1.Move
         canChangeSizeByNumericUpDown = False
-        ShowSelectionAreaLable()
+        ShowSelectionAreaLabel()
         canChangeSizeByNumericUpDown = True
     End Sub
 
     Private Sub UC_ResizeControl1_Re_Size(Left As Int32, Top As Int32, Width As Int32, Height As Int32) Handles UC_ResizeControl1.Re_Size
-        ShowSelectionAreaLable()
+        ShowSelectionAreaLabel()
     End Sub
 
     Private Sub UC_ResizeControl1_myDoubleClick() Handles UC_ResizeControl1.myDoubleClick

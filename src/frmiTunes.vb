@@ -11,7 +11,7 @@ Public Class frmiTunes
     Private iTunesIsAvailable As Boolean = False
     ''' <summary>
     ''' The columns are cleared and rebuilt in a fixed order. Index 1 (file name) and index 4
-    ''' (progress) are used by AutoAjustColumeWidth and AddFiles.
+    ''' (progress) are used by AutoAdjustColumnWidth and AddFiles.
     ''' </summary>
     Public Sub ChangeLanguageText()
         Try
@@ -66,7 +66,7 @@ Public Class frmiTunes
 
 #Region "init"
 
-    Private Sub AutoAjustColumeWidth()
+    Private Sub AutoAdjustColumnWidth()
         Try
             With ListviewConvert
                 ' The code assumes about 20 pixels a row. With Height 355, CInt(17.75) gives 18
@@ -157,7 +157,7 @@ Public Class frmiTunes
                         ' The item is added first, so Items.Count - 1 is its row. The bar goes in
                         ' column 4, the progress column.
                         .AddEmbeddedControl(vco, 4, .Items.Count - 1, DockStyle.Top)
-                        AutoAjustColumeWidth()
+                        AutoAdjustColumnWidth()
                         .EndUpdate()
                         ' The item keeps its bar so conversion progress can be drawn on the right
                         ' row.
@@ -181,7 +181,7 @@ Public Class frmiTunes
                 For Each item As ctl_itunes_item In .SelectedItems
                     .Items.Remove(item)
                 Next
-                AutoAjustColumeWidth()
+                AutoAdjustColumnWidth()
                 .EndUpdate()
                 ' Start is only offered while the list has items.
                 If .Items.Count = 0 Then
@@ -196,7 +196,7 @@ Public Class frmiTunes
         Try
             With ListviewConvert
                 .Items.Clear()
-                AutoAjustColumeWidth()
+                AutoAdjustColumnWidth()
                 btnStart.Enabled = False
             End With
         Catch ex As Exception
@@ -510,7 +510,7 @@ Public Class frmiTunes
 
     Private Sub Commform1_ResizeWindow() Handles Commform1.ResizeWindow
         Try
-            AutoAjustColumeWidth()
+            AutoAdjustColumnWidth()
         Catch ex As Exception
             Log(ex.ToString, True)
         End Try

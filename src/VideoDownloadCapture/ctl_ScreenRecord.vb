@@ -47,9 +47,9 @@ Namespace Global.VideoDownloadCapture
                 rbRecordScreen.Text = Lang.recordRecordScreen
                 rbRecordAudio.Text = Lang.recordRecordAudio
                 cbEnableAudio.Text = Lang.recordEnableAduio
-                lblRegion.Text = Lang.recordRecordRegion & Func.MaoHao
-                lblAudioInput.Text = Lang.recordAudioInput & Func.MaoHao
-                lblOutput.Text = Lang.commOutput & Func.MaoHao
+                lblRegion.Text = Lang.recordRecordRegion & Func.Colon
+                lblAudioInput.Text = Lang.recordAudioInput & Func.Colon
+                lblOutput.Text = Lang.commOutput & Func.Colon
                 Dim region As Integer = Math.Max(0, cmbRegion.SelectedIndex)
                 cmbRegion.Items.Clear()
                 cmbRegion.Items.AddRange(New Object() {Lang.recordRegionFullScreen, Lang.recordRegionCustomArea, Lang.recordRegionWindow, Lang.recordRecordAroundMouse})

@@ -685,7 +685,7 @@ Public Class frmMain
         Reg.Init()
         Reg.Verify()
 
-        Config.Audio_DefaultPlaybackDevice = Tools.GetDefaultPlaybakDevice()
+        Config.Audio_DefaultPlaybackDevice = Tools.GetDefaultPlaybackDevice()
 
         With tabDownload
             .Init()
@@ -791,7 +791,7 @@ Public Class frmMain
     ''' only while fading, so the window appears above others and then behaves normally. The shadow
     ''' is applied and the saved maximized state restored only once the window is opaque.
     ''' </summary>
-    Private Sub TimerOpcity_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles timerOpacity.Tick
+    Private Sub timerOpacity_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles timerOpacity.Tick
         Me.Visible = True
         Me.TopMost = True
         Dim op As Double = Me.Opacity + 0.1

@@ -119,7 +119,7 @@ Partial Public Class selectRecordRegion
         Set(ByVal value As Rectangle)
             _selectedImageRect = value
             If Not _selectedImageRect.IsEmpty Then
-                CalCulateSizeGripRect()
+                CalculateSizeGripRect()
                 Me.Invalidate()
             End If
         End Set
@@ -189,7 +189,7 @@ Partial Public Class selectRecordRegion
                     SelectedImageRect = GetSelectImageRect(e.Location)
                 Else
                     If _drawStyle = DrawStyle.None Then
-                        ChangeSelctImageRect(e.Location)
+                        ChangeSelectImageRect(e.Location)
                     End If
                 End If
             Else
@@ -496,7 +496,7 @@ Partial Public Class selectRecordRegion
             Me.StartPosition = FormStartPosition.Manual
             Me.Bounds = Screen.GetBounds(Me)
             Me.TopMost = True
-            _baseImage = GetDestopImage()
+            _baseImage = GetDesktopImage()
 
             Dim baseImage As Image = New Bitmap(_baseImage)
             Using g As Graphics = Graphics.FromImage(baseImage)
@@ -538,7 +538,7 @@ Partial Public Class selectRecordRegion
         End Try
     End Sub
 
-    Private Function GetDestopImage() As Image
+    Private Function GetDesktopImage() As Image
         Return SCapture.FullScreen(False)
     End Function
 
@@ -552,7 +552,7 @@ Partial Public Class selectRecordRegion
     ''' width 6 and a rect at (100,50), TopLeft is (97,47,6,6). CInt rounds half to even, so an odd
     ''' width of 5 gives an offset of 2.
     ''' </summary>
-    Private Sub CalCulateSizeGripRect()
+    Private Sub CalculateSizeGripRect()
         Try
             Dim rect As Rectangle = SelectedImageRect
             Dim rectLeft As Integer = rect.X
@@ -649,7 +649,7 @@ Partial Public Class selectRecordRegion
     ''' move, so a move with SizeGrip.All offsets only by the distance since the previous mouse
     ''' move.
     ''' </summary>
-    Private Sub ChangeSelctImageRect(ByVal mousePoint As Point)
+    Private Sub ChangeSelectImageRect(ByVal mousePoint As Point)
         Try
             Dim newBounds As Rectangle = _selectedImageBounds
             Dim leftEdge As Integer = newBounds.Left
