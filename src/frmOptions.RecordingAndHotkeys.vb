@@ -412,12 +412,13 @@ Partial Public Class frmOptions
     ''' </summary>
     Private Sub StopTest(Optional ByVal type As String = "")
         Try
-            ' asr is stopped and its buffer freed only while it is recording, so calling this when
-            ' idle is harmless.
+            ' asr is stopped and its buffer freed only while it is recording, and Func.ACA only
+            ' while a test runs, so calling this when idle is harmless.
             If asr.Status = AudioSoundRecorder.enumRecorderStates.RECORDING Then
                 asr.Stop()
                 asr.RecordedSound.FreeMemory()
             End If
+            If btnTestDeviceSound.ImageIndex = 1 OrElse btnTestSystemSound.ImageIndex = 1 Then Func.ACA.Stop()
             My.Computer.Audio.Stop()
             cmbPlaybackDevice.Enabled = True
             cmbRecordingDevice.Enabled = True

@@ -66,10 +66,16 @@ Public Class OptionsMenuTests
                        Dim w As frmOptions = DirectCast(f, frmOptions)
                        w.txtDownloadPath.Text = Path.GetTempPath()
                        w.cb_DownloadAuto.Checked = CBool(old(1))
+                       ' A sound test started and stopped again ends the capture it started.
+                       w.TabControl1.SelectedTab = w.TabPageScreenRecording
+                       w.btnTestDeviceSound.PerformClick()
+                       w.btnTestDeviceSound.PerformClick()
                        w.btnCancel.PerformClick()
                    End Sub)
             Assert.Equal(folder, Config.DownloadPath)
             Assert.Equal(Not CBool(old(1)), Config.DownloadAutoStart)
+            Dim coreAudio As String() = File.ReadAllLines(Config.filelog).Where(Function(l) l.Contains("CoreAudio: st")).ToArray
+            Assert.EndsWith("CoreAudio: stop", coreAudio.Last)
         Finally
             Config.DownloadPath = CStr(old(0)) : Config.DownloadAutoStart = CBool(old(1)) : Config.HotkeyStart = CStr(old(2))
             If ini Is Nothing Then File.Delete(Config.fileConfig) Else File.WriteAllText(Config.fileConfig, ini)
