@@ -265,8 +265,8 @@ Public Class frmiTunes
         Try
             With ListviewConvert
                 For Each item As ctl_itunes_item In .Items
-                    ' The stop flag is read only before each item starts. An item already under
-                    ' way still reaches Transfer2iTunes.
+                    ' The stop flag is read before each item starts and again after its
+                    ' conversion, so a stopped or failed conversion never reaches Transfer2iTunes.
                     If stopped Then Exit For
 
                     ' b means the container is MPEG-4, b2 that the first video stream is AVC, and
@@ -318,7 +318,12 @@ Public Class frmiTunes
                         ' can stop it from the UI thread.
                         vc = New iTunes.Converter(item)
                         isConverting = True
-                        vc.StartConverting()
+                        Dim converted As Boolean = vc.StartConverting()
+                        If stopped Then Exit For
+                        If Not converted Then
+                            item.Status = iTunesStatus.Error
+                            Continue For
+                        End If
                     End If
 
                     ' An item is marked Complete only when adding it to the library returns True.

@@ -36,7 +36,7 @@ Public Class ITunesAndAudioEditorTests
     ''' reminder is answered with Evaluate once its countdown ends. busyCheck runs right after
     ''' the batch has started. Returns the window after the batch.
     ''' </summary>
-    Private Shared Function RunBatch(ByVal folder As String, ByVal files As String(), Optional ByVal busyCheck As Action(Of frmiTunes) = Nothing) As frmiTunes
+    Private Shared Function RunBatch(ByVal folder As String, ByVal files As String(), Optional ByVal busyCheck As Action(Of frmiTunes) = Nothing, Optional ByVal wait As Integer = 60000) As frmiTunes
         ProgramFolder.Prepare()
         Environment.SetEnvironmentVariable("XDG_MUSIC_DIR", Path.Combine(folder, "Music"))
         iTunes.TransferiTunes.iTunesApp = Nothing
@@ -67,7 +67,7 @@ Public Class ITunesAndAudioEditorTests
         Click(frm.btnStart)
         answer.Dispose()
         If busyCheck IsNot Nothing Then busyCheck(frm)
-        Pump(60000, Function() frm.btnStart.Title = Lang.btnStart AndAlso frm.ListviewConvert.Items.Cast(Of ctl_itunes_item).All(Function(i) i.Status = iTunesStatus.Complete OrElse i.Status = iTunesStatus.Error))
+        Pump(wait, Function() frm.btnStart.Title = Lang.btnStart AndAlso frm.ListviewConvert.Items.Cast(Of ctl_itunes_item).All(Function(i) i.Status = iTunesStatus.Complete OrElse i.Status = iTunesStatus.Error))
         Pump(200)
         Return frm
     End Function
@@ -127,6 +127,26 @@ Public Class ITunesAndAudioEditorTests
             Assert.False(Reg.Registered)
             Assert.Equal(iTunesStatus.Complete, CType(frm.ListviewConvert.Items(0), ctl_itunes_item).Status)
             Assert.InRange(Seconds(Path.Combine(folder, "Music", "iTunes Library", "long.mp4")), 29.9, 30.2)
+        Finally
+            Finish(folder, convertPath)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub StoppedBatchAddsNothingToTheLibrary()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "svr itunes " & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(folder)
+        Dim convertPath As String = Config.ConvertPath
+        Try
+            Dim avi As String = MakeMedia(folder, "long.avi", "-f lavfi -i testsrc=duration=90:size=1280x720:rate=25")
+            Dim frm As frmiTunes = RunBatch(folder, {avi}, Sub(f)
+                                                               ' Stopped while the converter writes its output.
+                                                               Pump(30000, Function() File.Exists(Path.Combine(folder, "Convert", "long.mp4")))
+                                                               Click(f.btnStart)
+                                                           End Sub, 5000)
+
+            Assert.Equal(iTunesStatus.Waitting, CType(frm.ListviewConvert.Items(0), ctl_itunes_item).Status)
+            Assert.Equal(String.Format("{0}:  {1}", Lang.iTunesTracksCount, 0), frm.lblTrackCounts.Text)
         Finally
             Finish(folder, convertPath)
         End Try

@@ -8,7 +8,7 @@ Namespace iTunes
     ''' Converts one file of the iTunes window to MP4 (H.264 video, AAC sound) at the item's
     ''' OutputFullName with the converter program Func.FFMpegName (beside the exe). Only the item's
     ''' DurationTrim seconds are converted, which holds the trial limit for unregistered copies.
-    ''' StartConverting returns when the converter has ended.
+    ''' StartConverting returns when the converter has ended, True when it ended well.
     ''' </summary>
     Public Class Converter
 
@@ -21,9 +21,9 @@ Namespace iTunes
             _item = item
         End Sub
 
-        Public Sub StartConverting()
+        Public Function StartConverting() As Boolean
             Try
-                If _item Is Nothing OrElse _stopped Then Exit Sub
+                If _item Is Nothing OrElse _stopped Then Return False
                 Dim output As String = _item.OutputFullName
                 Dim folder As String = Path.GetDirectoryName(output)
                 If folder <> "" AndAlso Not Directory.Exists(folder) Then Directory.CreateDirectory(folder)
@@ -52,11 +52,12 @@ Namespace iTunes
                     p.WaitForExit()
                     _process = Nothing
                     If p.ExitCode = 0 AndAlso Not _stopped Then SetProgress(100)
+                    Return p.ExitCode = 0 AndAlso Not _stopped
                 End Using
             Catch ex As Exception
                 Tools.log(ex.ToString, True)
             End Try
-        End Sub
+        End Function
 
         Public Sub StopConverting()
             _stopped = True
