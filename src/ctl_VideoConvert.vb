@@ -1220,15 +1220,16 @@ Public Class ctl_VideoConvert
                 Next
             End With
 
-            ' This runs after the loop whether or not it ended early. StartMerge itself decides
-            ' from the checkbox and from each item's status.
-            StartMerge()
-
-            If Config.ConvertOpenFolder Then Tools.OpenFolder(Config.ConvertPath)
-            ' This runs on the conversion thread. AleardyShowedFinishedPrompt is set only after it
+            ' A stopped run is neither merged nor shown. StartMerge itself decides from the
+            ' checkbox and from each item's status.
+            If Not GlobalConvertStop Then
+                StartMerge()
+                If Config.ConvertOpenFolder Then Tools.OpenFolder(Config.ConvertPath)
+            End If
+            ' This runs on the UI thread. AleardyShowedFinishedPrompt is set only after it
             ' returns, so the finished summary shows at most once per run. If a stop has already
             ' set the flag, this call shows nothing.
-            Change_Button_Status_When_Stop_Convert()
+            Me.Invoke(New MethodInvoker(AddressOf Change_Button_Status_When_Stop_Convert))
             AleardyShowedFinishedPrompt = True
         Catch ex As Exception
             Tools.log(ex.ToString, True)

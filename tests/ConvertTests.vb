@@ -81,6 +81,7 @@ Public Class ConvertTests
         Pump(200)
         Dim t As ctl_VideoConvert = main.tabConvert
         t.PanelConvertItems.Controls.Clear()
+        t.cbMergeToOneFile.Checked = False
         t.txtOutPath.Text = Path.Combine(dir, "out")
         Config.ConvertOpenFolder = False
         Config.ConvertFinishedPrompt = False
@@ -149,7 +150,8 @@ Public Class ConvertTests
     <Fact>
     Public Sub StopEndsTheRunningConverter()
         Dim t As ctl_VideoConvert = Tab()
-        t.Add({Clip("long.mp4", 60, "320x240")})
+        t.Add({Clip("a.mp4", 3, "320x240"), Clip("b.mp4", 3, "320x240"), Clip("long.mp4", 60, "320x240")})
+        t.cbMergeToOneFile.Checked = True
         t.ctlProfile.InitSelectedProfileAndPreset("MP4", "HD 1280x720")
         OnDialog(Of frmReminder_Detail)(Sub(f) Click(f.btnLater))
         Click(t.btnConvert)
@@ -159,13 +161,15 @@ Public Class ConvertTests
                                               If vc Is Nothing Then Return Nothing
                                               Return CType(vc.GetType.GetField("_process", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(vc), Process)
                                           End Function
-        Assert.True(PumpUntil(Function() running() IsNot Nothing, 30))
+        Assert.True(PumpUntil(Function() Items(t)(1).ConvertStatus = ConvertStatus.Complete AndAlso running() IsNot Nothing, 30))
         Dim id As Integer = running().Id
 
         Click(t.btnConvert)
         Assert.True(PumpUntil(Function() Not t.isConverting, 20))
         Assert.Throws(Of ArgumentException)(Sub() Process.GetProcessById(id))
-        Assert.Equal(ConvertStatus.Error, Items(t)(0).ConvertStatus)
+        Assert.Equal(ConvertStatus.Error, Items(t)(2).ConvertStatus)
+        ' The parts finished before the stop are not merged afterwards.
+        Assert.False(PumpUntil(Function() Directory.GetFiles(Path.Combine(dir, "out"), "*_merged*").Length > 0, 5))
     End Sub
 
     <Fact>
