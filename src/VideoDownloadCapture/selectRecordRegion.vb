@@ -941,9 +941,7 @@ Partial Public Class selectRecordRegion
             If y_1 >= Config.screenHeight Then
                 y_1 = Config.screenHeight - 1
             End If
-            Dim baseImg As New Bitmap(_baseImage)
-            Dim clr As Color = baseImg.GetPixel(x_1, y_1)
-            baseImg.Dispose()
+            Dim clr As Color = CType(_baseImage, Bitmap).GetPixel(x_1, y_1)
             Dim sizeInfo As String = String.Format("Size: ({0} x {1})", selectRect.Width, selectRect.Height)
             Dim colorInfo As String = String.Format("RGB: ({0},{1},{2})", clr.R, clr.G, clr.B)
             g.DrawString(sizeInfo, Me.Font, magnifyBrush, imageMagnifyX + 2, rectTarget.Bottom + 4)
